@@ -1,0 +1,10 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' Both codes stay zero until a result is stored.
+''' </summary>
+Public Class ErrorInfo
+	Public ResultCode As Microsoft.PointOfService.ErrorCode = 0
+	Public ResultCodeExtended As Integer = 0
+End Class
