@@ -8,3 +8,10 @@ Public Class ErrorInfo
 	Public ResultCode As Microsoft.PointOfService.ErrorCode = 0
 	Public ResultCodeExtended As Integer = 0
 End Class
+
+''' <summary>
+''' The values stored in ErrorInfo.ResultCodeExtended.
+''' </summary>
+Public Enum ResCodeExtended
+	Success = 0
+End Enum

@@ -6,24 +6,6 @@ Partial Module OposMacro
     End Structure
 
 
-    ''' <summary>
-    ''' One parsed script command. ObjectType selects the device ("Printer", "Drawer" or
-    ''' "LDisplay"), ProcessName selects the operation, and aData holds its arguments.
-    ''' </summary>
-    Structure MacroDataType
-        Public ObjectType As String
-        Public ProcessName As String
-        ''' <summary>
-        ''' ReDim aData(20) creates 21 slots, indexes 0 to 20, and Initialize must run before aData
-        ''' is read, or the array is Nothing. Handlers that get the whole array can read any of
-        ''' those 21 arguments, while single-value commands use only aData(0).
-        ''' </summary>
-        <VBFixedArray(20)> Public aData() As String
-        Public Sub Initialize()
-            ReDim aData(20)
-        End Sub
-    End Structure
-
     Structure BarcodeType
         Public TypeName_Renamed As String
         Public TypeCode As Short

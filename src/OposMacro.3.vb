@@ -141,7 +141,7 @@ Partial Module OposMacro
 		Dim stData As String
 		Dim p_value As PosPrinter
 		Dim deviceName As String
-		Dim mkType As PrinterMarkFeeds = PrinterMarkFeeds.ToTakeUp
+		Dim mkType As PrinterMarkFeeds = PrinterMarkFeeds.Takeup
 		Dim nResultCode As Integer
 		Dim nSta As Short
 		
@@ -161,13 +161,13 @@ Partial Module OposMacro
 		'    'パラメータ取得
 		
 		If mac_PrintData(0) = "PTR_MF_TO_TAKEUP" Then
-			mkType = PrinterMarkFeeds.ToTakeUp
+			mkType = PrinterMarkFeeds.Takeup
 		ElseIf mac_PrintData(0) = "PTR_MF_TO_CUTTER" Then 
-			mkType = PrinterMarkFeeds.ToCutter
+			mkType = PrinterMarkFeeds.Cutter
 		ElseIf mac_PrintData(0) = "PTR_MF_TO_CURRENT_TOF" Then 
-			mkType = PrinterMarkFeeds.ToCurrentTopOfForm
+			mkType = PrinterMarkFeeds.CurrentTopOfForm
 		ElseIf mac_PrintData(0) = "PTR_MF_TO_NEXT_TOF" Then 
-			mkType = PrinterMarkFeeds.ToNextTopOfForm
+			mkType = PrinterMarkFeeds.NextTopOfForm
 		Else
 			mkType = CInt(Val(Trim(mac_PrintData(0))))
 		End If

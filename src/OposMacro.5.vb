@@ -5,6 +5,16 @@ Imports Microsoft.PointOfService
 
 Partial Module OposMacro
 
+	''' <summary>
+	''' The dicErrCode slots of the three devices. Private, so that it does not hide
+	''' Microsoft.PointOfService.DeviceType from the other files.
+	''' </summary>
+	Private Enum deviceType
+		pterDevice = 0
+		drawerDevice = 1
+		LineDisDevice = 2
+	End Enum
+
 	'=========================================================================================================================================================
 	' OposMacro Class Module				
 	' VBマクロクラス・モジュール

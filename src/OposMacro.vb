@@ -4,22 +4,6 @@ Imports Microsoft.PointOfService
 
 Partial Module OposMacro
 #Region "Macro Data Strucutures"
-    Public Structure StatusDataType
-        Dim ControlObj As System.Object
-        Dim PosControlObj As Microsoft.PointOfService.ControlStatus
-
-        Sub Initialize()
-            PosControlObj = New Microsoft.PointOfService.ControlStatus()
-        End Sub
-    End Structure
-    Public Structure MacroFileType
-        Dim mac_Name As String
-        Dim mac_ButtonState As Short
-        Sub Initialize()
-            Me.mac_Name = ""
-            Me.mac_ButtonState = 0
-        End Sub
-    End Structure
     Public Structure MacroDataType
         Dim ObjectType As String
         Dim ProcessName As String

@@ -763,4 +763,23 @@ ErrorIDX:
         'Results Initialize
         ResultsListNewIndex()
     End Sub
+
+    '
+    'Select the newest line of the results list
+    '
+    Public Sub ResultsListNewIndex()
+        fMainForm.frmOposResults.SelectResults()
+    End Sub
+
+    '
+    'Select the newest line of the events list
+    '
+    Public Sub EventsListNewIndex()
+        Dim frmEvents As fOposEvents = fMainForm.frmOposEvents
+        If frmEvents.InvokeRequired Then
+            frmEvents.Invoke(New fOposEvents.SelectEventListDelegate(AddressOf frmEvents.SelectEventList))
+        Else
+            frmEvents.SelectEventList()
+        End If
+    End Sub
 End Module

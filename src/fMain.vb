@@ -582,7 +582,7 @@ ErrHandler:
         ' Stops on an empty path even after a confirmed dialog.
         If Len(LogDataPath) = 0 Then Exit Sub
 
-        res = comSetLogFile(LogDataPath, 1)
+        Call comSetLogFile(LogDataPath, 1)
 
 ExitHere:
         Exit Sub

@@ -5,7 +5,6 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class fOposPrinter
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents Async As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
     Public WithEvents Label2 As System.Windows.Forms.Label
 
     '

@@ -10,7 +10,6 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class fOposPrinter
 	Inherits System.Windows.Forms.Form
 
-	Public WithEvents [Async] As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
 
 	Public Sub OPOS_ASYNCMODE()
 

@@ -67,11 +67,6 @@ Partial Friend Class fOposPrinter
 	Public WithEvents cmdPrintReceipt As System.Windows.Forms.Button
 	Public WithEvents cmdPrintTicket As System.Windows.Forms.Button
 	Public WithEvents fDemo As System.Windows.Forms.GroupBox
-	''' <summary>
-	''' These Compatibility control arrays route events from their member controls to one shared
-	''' handler that receives the member's index.
-	''' </summary>
-	Friend WithEvents Async As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
 #End Region
 
 	''' <summary>
