@@ -1085,11 +1085,17 @@ ErrHandler:
             _sbStatusBar_Panel5.Enabled = False
         End If
 
-        If Control.IsKeyLocked(Keys.Insert) Then
-            _sbStatusBar_Panel6.Enabled = True
-        Else
+        ' Mono reads only the CapsLock, NumLock and ScrollLock states and throws for Insert; the INS
+        ' panel then stays disabled.
+        Try
+            If Control.IsKeyLocked(Keys.Insert) Then
+                _sbStatusBar_Panel6.Enabled = True
+            Else
+                _sbStatusBar_Panel6.Enabled = False
+            End If
+        Catch ex As NotSupportedException
             _sbStatusBar_Panel6.Enabled = False
-        End If
+        End Try
 
     End Sub
 
