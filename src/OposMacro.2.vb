@@ -422,7 +422,7 @@ Partial Module OposMacro
             '選択されているドライバ名のインデックスを取得
             selDriverIndex = fMainForm.frmOposLDisplay.cmbDeviceName.Item(2).SelectedIndex
             '選択されているドライバ名を取得する
-            deviceKey = fMainForm.frmOposDrawer.dicDrawerlist.Item(selDriverIndex)
+            deviceKey = fMainForm.frmOposLDisplay.diclDisplaylist.Item(selDriverIndex)
 
             If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or _
                 Not fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(deviceKey) Then

@@ -350,7 +350,7 @@ Partial Module OposMacro
 				Dim p_value As LineDisplay
 				
 				nSta = fMainForm.frmOposLDisplay.cmbDeviceName.Item(2).SelectedIndex
-				deviceName = fMainForm.frmOposDrawer.dicDrawerlist(nSta)
+				deviceName = fMainForm.frmOposLDisplay.diclDisplaylist(nSta)
 				
 				If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(deviceName) = False Then
 					fMainForm.LinedisplayDic(deviceName)
@@ -486,7 +486,7 @@ Partial Module OposMacro
 				Dim p_value As LineDisplay
 				
 				nSta = fMainForm.frmOposLDisplay.cmbDeviceName.Item(2).SelectedIndex
-				deviceName = fMainForm.frmOposDrawer.dicDrawerlist(nSta)
+				deviceName = fMainForm.frmOposLDisplay.diclDisplaylist(nSta)
 				
 				If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(deviceName) = False Then
 					fMainForm.LinedisplayDic(deviceName)

@@ -120,7 +120,7 @@ Partial Module OposMacro
 
             ' Combo slot 2 belongs to the line display form.
             index = fMainForm.frmOposLDisplay.cmbDeviceName.Item(2).SelectedIndex
-            device = fMainForm.frmOposDrawer.dicDrawerlist(index)
+            device = fMainForm.frmOposLDisplay.diclDisplaylist(index)
             If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(device) = False Then
                 Call fMainForm.LinedisplayDic(device)
                 Call fMainForm.errCodeDic()
@@ -322,7 +322,7 @@ Partial Module OposMacro
         ElseIf Trim(mac_ObjectType) = "LDisplay" Then 'LineDisplay
 
             Dim index As Short = fMainForm.frmOposLDisplay.cmbDeviceName.Item(2).SelectedIndex
-            device = fMainForm.frmOposDrawer.dicDrawerlist(index)
+            device = fMainForm.frmOposLDisplay.diclDisplaylist(index)
             If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(device) = False Then
                 Call fMainForm.LinedisplayDic(device)
                 Call fMainForm.errCodeDic()

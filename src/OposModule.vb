@@ -512,13 +512,13 @@ Module OposModule
         '
         Select Case strDeviceClassName
             Case "PRN"
-                FndClassName = "[ OPOS PRINTER PROPERTIES ]"
+                FndClassName = "[ POSPRINTER PROPERTIES ]"
             Case "DRW"
                 ' Each header string must match the list header text character for character,
                 ' spelling included.
-                FndClassName = "[ OPOS CHASH DRAWER PROPERTIES ]"
+                FndClassName = "[ CHASHDRAWER PROPERTIES ]"
             Case "DSP"
-                FndClassName = "[ OPOS LINE DISPLAY PROPERTIES ]"
+                FndClassName = "[ LINEDISPLAY PROPERTIES ]"
             Case Else
                 Exit Sub
         End Select
@@ -564,11 +564,11 @@ Module OposModule
             strName = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(fMainForm.frmOposProp.lstProperties, intNum)
             ' A header that is absent leaves its index at the earlier value (0 before the first
             ' run). If a header appears twice, the last one wins.
-            If strName = "[ OPOS PRINTER PROPERTIES ]" Then
+            If strName = "[ POSPRINTER PROPERTIES ]" Then
                 intPrnNameListCount = intNum
-            ElseIf strName = "[ OPOS CHASH DRAWER PROPERTIES ]" Then
+            ElseIf strName = "[ CHASHDRAWER PROPERTIES ]" Then
                 intDrwNameListCount = intNum
-            ElseIf strName = "[ OPOS LINE DISPLAY PROPERTIES ]" Then
+            ElseIf strName = "[ LINEDISPLAY PROPERTIES ]" Then
                 intDspNameListCount = intNum
             End If
 
@@ -598,16 +598,17 @@ Module OposModule
         ' DeviceName Check 
         If ListText <> "" Then
 
-            ' The class is inferred from position, so the list must hold the display block first,
-            ' then the printer header, then the drawer header, and the header indexes must be
-            ' current from PropDevNameSerch. With headers at 0 (display), 40 (printer) and 90
-            ' (drawer), index 55 gives PRN, 95 gives DRW and 10 gives DSP.
-            If ListCount < intDrwNameListCount And ListCount > intPrnNameListCount Then
-                strDeviceClassName = "PRN"
+            ' The class is inferred from position: RENEW_OPOS_PROPERTY writes the printer block,
+            ' then the drawer block, then the display block, and PropDevNameSerch finds their
+            ' headers in the list as it is now. With headers at 0 (printer), 140 (drawer) and 160
+            ' (display), index 55 gives PRN, 145 gives DRW and 170 gives DSP.
+            Call PropDevNameSerch()
+            If ListCount > intDspNameListCount Then
+                strDeviceClassName = "DSP"
             ElseIf ListCount > intDrwNameListCount Then
                 strDeviceClassName = "DRW"
             Else
-                strDeviceClassName = "DSP"
+                strDeviceClassName = "PRN"
             End If
 
             '-> Name and property data

@@ -128,6 +128,13 @@ Friend Class fMain
             .SetBounds(VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(frmOposPrinter.Width) + 5), VB6.TwipsToPixelsY(5), VB6.TwipsToPixelsX(4510), frmOposPrinter.Height)
         End With
 
+        'restore last positions of child windows on the desk
+        With frmOposLDisplay
+            .Show()
+            ' Under the drawer, at its designed size.
+            .SetBounds(VB6.TwipsToPixelsX(0), VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(frmOposPrinter.Height) + VB6.PixelsToTwipsY(frmOposDrawer.Height) + 10), .Width, .Height)
+        End With
+
         ' Focus starts on the printer's device-name field.
         frmOposPrinter.Activate()
         frmOposPrinter._cmbDeviceName_0.Focus()

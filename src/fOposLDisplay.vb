@@ -69,7 +69,7 @@ Friend Class fOposLDisplay
     End Sub
 
     Private Sub cmdDspCheckHealth_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDspCheckHealth.Click
-        OposCheckHealth.OPOS_LDISPLAY_CHECKHEALTH(cmbDspCheckHealth)
+        OposCheckHealth.OPOS_LDISPLAY_CHECKHEALTH(cmbDspCheckHealth.Text)
         Call ResultsListNewIndex()
         ' The extended error code is looked up only when check health ended with
         ' ErrorCode.Extended.

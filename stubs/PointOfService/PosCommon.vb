@@ -18,6 +18,7 @@ Public MustInherit Class PosCommon
     Private mFreezeEvents As Boolean
     Private mPowerNotify As PowerNotification = PowerNotification.Disabled
     Private mCheckHealthText As String = ""
+    Private mBinaryConversion As Integer
 
     Public Event StatusUpdateEvent As StatusUpdateEventHandler
 
@@ -140,6 +141,18 @@ Public MustInherit Class PosCommon
         Get
             Return If(mEnabled AndAlso mPowerNotify = PowerNotification.Enabled, PowerState.Online, PowerState.Unknown)
         End Get
+    End Property
+
+    ''' <summary>0 none, 1 nibble, 2 decimal.</summary>
+    Public Property BinaryConversion As Integer
+        Get
+            Return mBinaryConversion
+        End Get
+        Set(ByVal value As Integer)
+            RequireOpen()
+            If value < 0 OrElse value > 2 Then Throw Failure(ErrorCode.Illegal, "Unknown BinaryConversion value.")
+            mBinaryConversion = value
+        End Set
     End Property
 
     Public ReadOnly Property CapPowerReporting As PowerReporting = PowerReporting.Standard
