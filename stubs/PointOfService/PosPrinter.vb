@@ -12,7 +12,7 @@ Public Class PosPrinter
     Public Const CharacterSetAnsi As Integer = 999
 
     Private Const ExtendedBadFormat As Integer = 207
-    Private Shared ReadOnly EscapeSequence As New Regex("^\x1B\|(!?)(\d*)([a-zA-Z]{1,3})")
+    Private Shared ReadOnly EscapeSequence As New Regex("^\x1B\|(!?)(\d*)([a-z]{0,2}[A-Z])")
     Private Shared ReadOnly KnownSequences As New HashSet(Of String) From {
         "N", "bC", "iC", "uC", "hC", "vC", "C", "rC", "sC", "rvC", "tbC", "tpC", "cA", "rA", "lA",
         "fT", "B", "P", "fP", "sP", "lF", "uF", "rF", "E", "tL", "bL"}
