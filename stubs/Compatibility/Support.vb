@@ -64,8 +64,10 @@ Public Module Support
         Return Strings.Format(Expression, Style)
     End Function
 
+    ''' <summary>The instance handle of the calling program's module.</summary>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Function GetHInstance() As IntPtr
-        Return System.Runtime.InteropServices.Marshal.GetHINSTANCE(System.Reflection.Assembly.GetEntryAssembly().GetModules()(0))
+        Return System.Runtime.InteropServices.Marshal.GetHINSTANCE(System.Reflection.Assembly.GetCallingAssembly().GetModules()(0))
     End Function
 End Module
 

@@ -1,0 +1,28 @@
+Public Class MacroTests
+    Inherits ProgramTest
+
+    Private Sub RunMacro(ParamArray lines As String())
+        Dim macro As String = Path.Combine(WorkFolder, "test.mac")
+        File.WriteAllLines(macro, lines)
+        Mac_MacroStart(macro)
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub LDisplayCommandsWorkOnThePanelsDisplay()
+        RunMacro("LDisplay.Open(x)", "LDisplay.Claim(1000)", "LDisplay.DeviceEnabled = True")
+        Dim display As Microsoft.PointOfService.LineDisplay = fMainForm.frmOposLDisplay.diclDisplay.Values.Single()
+        Assert.True(display.DeviceEnabled)
+        Assert.Contains("LDisplay_DeviceEnabled", LogBuff)
+    End Sub
+
+    <Fact>
+    Public Sub OposConstantsSetTheirValues()
+        RunMacro("Printer.Open(x)", "Printer.PowerNotify = OPOS_PN_ENABLED", "Printer.MapMode = PTR_MM_METRIC", "Printer.BinaryConversion = 1")
+        Call RENEW_OPOS_PROPERTY()
+        Assert.Contains("PowerNotify : PowerNotification.Enabled", Properties())
+        Assert.Contains("MapMode : MapMode.Metric", Properties())
+        Assert.Contains("Printer_BinaryConversionProperty: ErrorCode-> OposSuccess", LogBuff)
+        Assert.Equal(1, fMainForm.frmOposPrinter.dicPrinter.Values.Single().BinaryConversion)
+    End Sub
+End Class
