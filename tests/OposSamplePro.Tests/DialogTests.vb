@@ -39,6 +39,18 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub PrintBitmapOfAFileThatIsNoBitmapGivesTheExtendedCode()
+        EnablePrinter()
+        Dim notBitmap As String = Path.Combine(WorkFolder, "note.bmp")
+        File.WriteAllText(notBitmap, "not a bitmap")
+        Choose(notBitmap)
+        Click(fMainForm.frmOposPrinter.cmdPrintBitmap)
+        Assert.Contains("PrintBitmap-> OposEExtended[ 114]", LastResult())
+        Assert.Contains("ErrorCodeExtended : 207", Properties())
+        Assert.Empty(PaperLines())
+    End Sub
+
+    <Fact>
     Public Sub SetBitmapStoresTheChosenFileForEscB()
         EnablePrinter()
         Choose(Bitmap())

@@ -4,6 +4,7 @@ Public Class MacroTests
     Private Sub RunMacro(ParamArray lines As String())
         Dim macro As String = Path.Combine(WorkFolder, "test.mac")
         File.WriteAllLines(macro, lines)
+        LogBuff = ""
         Mac_MacroStart(macro)
         Pump()
     End Sub
@@ -14,6 +15,15 @@ Public Class MacroTests
         Dim display As Microsoft.PointOfService.LineDisplay = fMainForm.frmOposLDisplay.diclDisplay.Values.Single()
         Assert.True(display.DeviceEnabled)
         Assert.Contains("LDisplay_DeviceEnabled", LogBuff)
+    End Sub
+
+    <Fact>
+    Public Sub ALineWithoutADotStopsReadingWithAMessage()
+        AnswerNextDialog(Nothing, "OK")
+        RunMacro("Printer.Open(x)", "Printer Claim(1000)", "Printer.DeviceEnabled = True")
+        Assert.Contains("--Macro file syntax error--", LogBuff)
+        Assert.Contains("Printer_Open", LogBuff)
+        Assert.DoesNotContain("Printer_DeviceEnabled", LogBuff)
     End Sub
 
     <Fact>

@@ -28,6 +28,16 @@ Public Class PrinterTests
     End Sub
 
     <Fact>
+    Public Sub ClaimTimeoutTakesANumberAndKeepsTheOldValueOnCancel()
+        AnswerNextDialog("2500", "OK")
+        fMainForm.mnuEditClaimTimeOut.PerformClick()
+        Assert.Equal(2500, lngClaimTimeOut)
+        AnswerNextDialog("", "Cancel")
+        fMainForm.mnuEditClaimTimeOut.PerformClick()
+        Assert.Equal(2500, lngClaimTimeOut)
+    End Sub
+
+    <Fact>
     Public Sub PrintTextPrintsBothLinesWithTheirEscapeSequences()
         EnablePrinter()
         With fMainForm.frmOposPrinter

@@ -67,6 +67,9 @@ Public MustInherit Class ProgramTest
         End With
     End Sub
 
+    ''' <summary>The labels of the last dialog that AnswerNextDialog answered.</summary>
+    Protected Shared DialogText As String
+
     ''' <summary>
     ''' Answers the next modal dialog (InputBox, MsgBox) as a user would: types the text, if any, into
     ''' its text box and presses its first button whose text is one of the answers.
@@ -80,6 +83,7 @@ Public MustInherit Class ProgramTest
                     If ours.Contains(dialog) OrElse Not dialog.Visible Then Continue For
                     timer.Stop()
                     Dim controls As List(Of Control) = AllControls(dialog)
+                    DialogText = String.Join(vbLf, controls.OfType(Of Label).Select(Function(l) l.Text))
                     Dim box As TextBox = controls.OfType(Of TextBox).FirstOrDefault()
                     If box IsNot Nothing AndAlso typed IsNot Nothing Then box.Text = typed
                     controls.OfType(Of Button).First(Function(b) buttons.Contains(b.Text.Replace("&", ""))).PerformClick()

@@ -27,4 +27,12 @@ Public Class PropertyTests
         Assert.Contains("BlinkRate :  250", rows)
         Assert.Equal(56, fMainForm.frmOposPrinter.dicPrinter.Values.Single().RecLineChars)
     End Sub
+
+    <Fact>
+    Public Sub RotateSpecialOffersTheListOfRotations()
+        Click(fMainForm.frmOposPrinter._cmdOpen_0)
+        EditRow("[ POSPRINTER PROPERTIES ]", "RotateSpecial", "257")
+        Assert.Contains("257 : Right 90", DialogText)
+        Assert.Equal(Microsoft.PointOfService.Rotation.Right90, fMainForm.frmOposPrinter.dicPrinter.Values.Single().RotateSpecial)
+    End Sub
 End Class

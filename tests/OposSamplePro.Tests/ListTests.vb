@@ -1,0 +1,24 @@
+Public Class ListTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub EditCopyPutsTheSelectedResultsLineOnTheClipboard()
+        Click(fMainForm.frmOposPrinter._cmdOpen_0)
+        With fMainForm.frmOposResults
+            .Activate()
+            .Results.Focus()
+            Pump()
+            .Results.ClearSelected()
+            .Results.SelectedIndex = 0
+        End With
+        fMainForm.mnuEditCopy.PerformClick()
+        Assert.Equal(Results()(0) & vbCrLf, Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub ClearEmptiesTheResultsList()
+        Click(fMainForm.frmOposPrinter._cmdOpen_0)
+        Click(fMainForm.frmOposResults.cmdClearReturn)
+        Assert.Empty(Results())
+    End Sub
+End Class
