@@ -137,12 +137,6 @@ Public Class LineDisplay
         End Get
     End Property
 
-    Private Sub Store(Of T)(ByRef field As T, ByVal value As T, Optional ByVal valid As Boolean = True)
-        RequireOpen()
-        If Not valid Then Throw Failure(ErrorCode.Illegal, "The value " & value.ToString() & " is not supported.")
-        field = value
-    End Sub
-
     Public ReadOnly Property Rows As Integer
         Get
             Return Window.Rows

@@ -52,6 +52,13 @@ Public MustInherit Class PosCommon
         If Not mEnabled Then Throw Failure(ErrorCode.Disabled, "The device is disabled.")
     End Sub
 
+    ''' <summary>Sets a property the program writes, so that it reads back the value written.</summary>
+    Protected Sub Store(Of T)(ByRef field As T, ByVal value As T, Optional ByVal valid As Boolean = True)
+        RequireOpen()
+        If Not valid Then Throw Failure(ErrorCode.Illegal, "The value " & value.ToString() & " is not supported.")
+        field = value
+    End Sub
+
     Public Overridable Sub Open()
         If mState <> ControlState.Closed Then Throw Failure(ErrorCode.Illegal, "The device is already open.")
         mState = ControlState.Idle
@@ -149,9 +156,7 @@ Public MustInherit Class PosCommon
             Return mBinaryConversion
         End Get
         Set(ByVal value As Integer)
-            RequireOpen()
-            If value < 0 OrElse value > 2 Then Throw Failure(ErrorCode.Illegal, "Unknown BinaryConversion value.")
-            mBinaryConversion = value
+            Store(mBinaryConversion, value, value >= 0 AndAlso value <= 2)
         End Set
     End Property
 

@@ -141,12 +141,6 @@ Public Class PosPrinter
     Public ReadOnly Property ErrorString As String = ""
 
     ' ---- Properties the program writes; each reads back the value written ----
-    Private Sub Store(Of T)(ByRef field As T, ByVal value As T, Optional ByVal valid As Boolean = True)
-        RequireOpen()
-        If Not valid Then Throw Failure(ErrorCode.Illegal, "The value " & value.ToString() & " is not supported.")
-        field = value
-    End Sub
-
     Public Property AsyncMode As Boolean
         Get
             Return mAsyncMode
