@@ -73,15 +73,27 @@ static int choose_file(OPENFILENAME *ofn, int save)
     }
     for (const char *f = ofn->lpstrFilter; f && *f && argc < MAX_ARGS - 2;) {
         const char *pattern = f + strlen(f) + 1;
-        char *arg = malloc(strlen(f) + strlen(pattern) + 20);
+        char *arg = malloc(2 * strlen(f) + strlen(pattern) + 20);
         sprintf(arg, "--file-filter=%s |", f);
         for (const char *p = pattern; *p; p++) {
             size_t n = strlen(arg);
             arg[n] = (*p == ';') ? ' ' : *p;
             arg[n + 1] = '\0';
         }
-        if (!*pattern)
-            strcat(arg, " *");
+        if (!*pattern) {
+            /* Mono passes the filter only up to its first null character: the patterns are then
+               taken from the description's parentheses, as in "Bitmap Files (*.bmp)". */
+            const char *open = strrchr(f, '('), *close = strrchr(f, ')');
+            if (open && close > open) {
+                for (const char *p = open + 1; p < close; p++) {
+                    size_t n = strlen(arg);
+                    arg[n] = (*p == ';') ? ' ' : *p;
+                    arg[n + 1] = '\0';
+                }
+            } else {
+                strcat(arg, " *");
+            }
+        }
         argv[argc++] = arg;
         if (!*pattern)
             break;

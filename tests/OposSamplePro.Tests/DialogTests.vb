@@ -35,7 +35,8 @@ Public Class DialogTests
         Choose(Bitmap())
         Click(fMainForm.frmOposPrinter.cmdPrintBitmap)
         Assert.Equal({"[Bitmap logo.bmp 4x2 width -11 align -1]"}, PaperLines())
-        Assert.Contains("--title=Select Bitmap File", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
+        Assert.Contains("--title=Select Bitmap File  --filename=", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
+        Assert.Contains("--file-filter=Bitmap Files (*.bmp) |*.bmp", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
     End Sub
 
     <Fact>
