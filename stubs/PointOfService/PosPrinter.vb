@@ -368,6 +368,10 @@ Public Class PosPrinter
             transactionLines.AddRange(lines)
             Return
         End If
+        AppendToPaper(lines)
+    End Sub
+
+    Private Sub AppendToPaper(ByVal lines As IEnumerable(Of String))
         File.AppendAllLines(Info.Setting("PaperFile", "printer-paper.txt"), lines)
     End Sub
 
@@ -419,27 +423,29 @@ Public Class PosPrinter
         Return lines
     End Function
 
+    Private Function StationLines(ByVal station As PrinterStation, ByVal data As String) As List(Of String)
+        Return Render(data).ConvertAll(Function(line) Prefix(station) & line)
+    End Function
+
     Private Sub PrintText(ByVal station As PrinterStation, ByVal data As String)
-        Dim lines As List(Of String) = Render(data)
-        WriteLines(lines.ConvertAll(Function(line) Prefix(station) & line))
+        WriteLines(StationLines(station, data))
     End Sub
 
     Public Sub PrintNormal(ByVal station As PrinterStation, ByVal data As String)
         RequireStation(station)
-        If Not mAsyncMode Then Render(data)
         Perform(Sub() PrintText(station, data))
     End Sub
 
     Public Sub PrintImmediate(ByVal station As PrinterStation, ByVal data As String)
         RequireStation(station)
-        Dim lines As List(Of String) = Render(data)
-        File.AppendAllLines(Info.Setting("PaperFile", "printer-paper.txt"), lines.ConvertAll(Function(line) Prefix(station) & line))
+        AppendToPaper(StationLines(station, data))
     End Sub
 
     ''' <summary>Receipt and journal together: data1 to the receipt, data2 to the journal.</summary>
     Public Sub PrintTwoNormal(ByVal stations As PrinterStation, ByVal data1 As String, ByVal data2 As String)
         RequireEnabled()
         If stations <> PrinterStation.TwoReceiptJournal Then Throw Failure(ErrorCode.Illegal, "Station " & stations.ToString() & " is not present.")
+        ' Both parts are checked first, so that a bad second part prints nothing.
         Render(data1)
         Render(data2)
         Perform(Sub()
@@ -475,7 +481,6 @@ Public Class PosPrinter
 
     Public Sub PrintBitmap(ByVal station As PrinterStation, ByVal fileName As String, ByVal width As Integer, ByVal alignment As Integer)
         RequireStation(station)
-        If Not mAsyncMode Then ReadBitmap(fileName)
         Perform(Sub() WriteLines({Prefix(station) & "[Bitmap " & ReadBitmap(fileName) & " width " & width & " align " & alignment & "]"}))
     End Sub
 
