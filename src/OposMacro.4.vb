@@ -539,66 +539,7 @@ Partial Module OposMacro
 
     End Sub
 
-    ''' <summary>
-    ''' Sets BinaryConversion on the picked printer or line display and logs the result code, as
-    ''' Mac_FreezeEvents does.
-    ''' </summary>
     Public Sub Mac_BinaryConversion(ByRef mac_ObjectType As String, ByRef mac_bData As String)
-
-        Dim find_string As String = ""    'ｸﾞﾘｯﾄﾞ検索文字列
-
-        Dim shSelectedPrinterCnt As Short
-        Dim strPrinterName As String '選択プリンター名
-        Dim fPrinterControl As PosPrinter
-        Dim shSelectedLDisplayCnt As Short
-        Dim strLDisplayName As String '選択ラインディスプレイ名
-        Dim foposLineDisplay As LineDisplay
-        Dim Error_Code As Integer
-
-        If Trim(mac_ObjectType) = "Printer" Then
-            shSelectedPrinterCnt = fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex
-            strPrinterName = fMainForm.frmOposPrinter.dicPrinterlist(shSelectedPrinterCnt)
-            If fMainForm.frmOposPrinter.dicPrinter.Count <= 0 Or _
-            Not fMainForm.frmOposPrinter.dicPrinter.ContainsKey(strPrinterName) Then
-                fMainForm.posPrinterDic(strPrinterName)                  'oposｺﾝﾄﾛｰﾙの生成
-                fMainForm.errCodeDic()                                'ｴﾗｰｺｰﾄﾞの展開
-            End If
-            fPrinterControl = fMainForm.frmOposPrinter.dicPrinter.Item(strPrinterName)
-
-            Try
-                fMainForm.dicErrCode(0).ResultCode = ErrorCode.Success
-                fMainForm.dicErrCode(0).ResultCodeExtended = 0
-                fPrinterControl.BinaryConversion = CInt(Val(Trim(mac_bData)))
-            Catch er_pos As PosControlException
-                fMainForm.dicErrCode(0).ResultCode = er_pos.ErrorCode
-                fMainForm.dicErrCode(0).ResultCodeExtended = er_pos.ErrorCodeExtended
-            End Try
-            Error_Code = fMainForm.dicErrCode(0).ResultCode
-
-        ElseIf Trim(mac_ObjectType) = "LDisplay" Then
-            shSelectedLDisplayCnt = fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex
-            strLDisplayName = fMainForm.frmOposLDisplay.diclDisplaylist(shSelectedLDisplayCnt)
-            If fMainForm.frmOposLDisplay.diclDisplay.Count <= 0 Or _
-            Not fMainForm.frmOposLDisplay.diclDisplay.ContainsKey(strLDisplayName) Then
-                fMainForm.LinedisplayDic(strLDisplayName)                  'oposｺﾝﾄﾛｰﾙの生成
-                fMainForm.errCodeDic()                                'ｴﾗｰｺｰﾄﾞの展開
-            End If
-            foposLineDisplay = fMainForm.frmOposLDisplay.diclDisplay.Item(strLDisplayName)
-
-            Try
-                fMainForm.dicErrCode(2).ResultCode = ErrorCode.Success
-                fMainForm.dicErrCode(2).ResultCodeExtended = 0
-                foposLineDisplay.BinaryConversion = CInt(Val(Trim(mac_bData)))
-            Catch er_pos As PosControlException
-                fMainForm.dicErrCode(2).ResultCode = er_pos.ErrorCode
-                fMainForm.dicErrCode(2).ResultCodeExtended = er_pos.ErrorCodeExtended
-            End Try
-            Error_Code = fMainForm.dicErrCode(2).ResultCode
-
-        End If
-
-        'ログﾌｧｲﾙ書込み
-        LogDisp(mac_ObjectType + "_BinaryConversionProperty", find_string, Str(Error_Code), "")
 
     End Sub
 

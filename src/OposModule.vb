@@ -732,6 +732,10 @@ ErrorIDX:
                 .ProgressBar.Minimum = lngProgressMinValue
                 .ProgressBar.Maximum = lngProgressMaxValue
                 .Show()
+                ' Windows' Show() brings the hidden MDI child to the front; Mono's leaves it behind the
+                ' others, and BringToFront alone does not raise it where Mono takes it to be in front.
+                .SendToBack()
+                .BringToFront()
                 .lblCaption1.Text = strCaption1
                 .lblCaption2.Text = strCaption2
                 .ProgressBar.Value = lngProgressValue

@@ -2,9 +2,7 @@ Imports Microsoft.PointOfService
 
 ''' <summary>
 ''' Opens the device selected on each form. Index 0, 1 and 2 of cmbDeviceName and dicErrCode select
-''' the printer, drawer and display respectively. Open also joins the device's events to the
-''' handlers fMain holds ready; RemoveHandler first keeps a device from being joined twice when it is
-''' opened again.
+''' the printer, drawer and display respectively.
 ''' </summary>
 Module OposOpen
 
@@ -34,13 +32,6 @@ Module OposOpen
             fMainForm.dicErrCode(0).ResultCodeExtended = exp.ErrorCodeExtended
 
         End Try
-
-        RemoveHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.posPrinterStatusUpdateEvent
-        RemoveHandler clsOpen.ErrorEvent, AddressOf fMainForm.posPrinterErrorEvent
-        RemoveHandler clsOpen.OutputCompleteEvent, AddressOf fMainForm.posPrinterOutputCompleteEvent
-        AddHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.posPrinterStatusUpdateEvent
-        AddHandler clsOpen.ErrorEvent, AddressOf fMainForm.posPrinterErrorEvent
-        AddHandler clsOpen.OutputCompleteEvent, AddressOf fMainForm.posPrinterOutputCompleteEvent
 
         Call OposResult("PRN", "PrinterOpen", fMainForm.dicErrCode(0).ResultCode, 1)
     End Sub
@@ -72,9 +63,6 @@ Module OposOpen
 
         End Try
 
-        RemoveHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.csDrawerStatusUpdateEvent
-        AddHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.csDrawerStatusUpdateEvent
-
         Call OposResult("DRW", "DrawerOpen", fMainForm.dicErrCode(1).ResultCode, 1)
     End Sub
 
@@ -104,9 +92,6 @@ Module OposOpen
             fMainForm.dicErrCode(2).ResultCodeExtended = exp.ErrorCodeExtended
 
         End Try
-
-        RemoveHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.posLDisplayStatusUpdateEvent
-        AddHandler clsOpen.StatusUpdateEvent, AddressOf fMainForm.posLDisplayStatusUpdateEvent
 
         Call OposResult("DSP", "DisplayOpen", fMainForm.dicErrCode(2).ResultCode, 1)
     End Sub

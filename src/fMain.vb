@@ -150,7 +150,7 @@ Friend Class fMain
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         If UnloadFlag = 1 Then
-            Cancel = True
+            eventArgs.Cancel = True
         Else
             eventArgs.Cancel = Cancel
         End If
@@ -985,6 +985,10 @@ ErrHandler:
         If (Not frmOposPrinter.dicPrinter.ContainsKey(Index)) Then
             frmOposPrinter.dicPrinter(Index) = DirectCast(frmOposPrinter.posExplorer.CreateInstance( _
             frmOposPrinter.printerDevice(frmOposPrinter.cmbDeviceName(0).SelectedIndex)), PosPrinter)
+            ' The device's events are joined here, once, for the panels and the macros alike.
+            AddHandler frmOposPrinter.dicPrinter(Index).StatusUpdateEvent, AddressOf posPrinterStatusUpdateEvent
+            AddHandler frmOposPrinter.dicPrinter(Index).ErrorEvent, AddressOf posPrinterErrorEvent
+            AddHandler frmOposPrinter.dicPrinter(Index).OutputCompleteEvent, AddressOf posPrinterOutputCompleteEvent
         End If
     End Sub
 
@@ -996,6 +1000,7 @@ ErrHandler:
         If (Not frmOposDrawer.dicDrawer.ContainsKey(Index)) Then
             frmOposDrawer.dicDrawer(Index) = DirectCast(frmOposDrawer.posExplorer.CreateInstance( _
             frmOposDrawer.drawerDevice(frmOposDrawer.cmbDeviceName(1).SelectedIndex)), CashDrawer)
+            AddHandler frmOposDrawer.dicDrawer(Index).StatusUpdateEvent, AddressOf csDrawerStatusUpdateEvent
         End If
     End Sub
 
@@ -1005,6 +1010,7 @@ ErrHandler:
         If (Not frmOposLDisplay.diclDisplay.ContainsKey(Index)) Then
             frmOposLDisplay.diclDisplay(Index) = DirectCast(frmOposLDisplay.posExplorer.CreateInstance( _
             frmOposLDisplay.ldisplayDevice(frmOposLDisplay.cmbDeviceName(2).SelectedIndex)), LineDisplay)
+            AddHandler frmOposLDisplay.diclDisplay(Index).StatusUpdateEvent, AddressOf posLDisplayStatusUpdateEvent
         End If
     End Sub
 

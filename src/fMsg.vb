@@ -68,7 +68,7 @@ Friend Class fMsg
 		CancelPrint()
 		
 		If UnloadFlag = 1 Then
-			Cancel = True
+			eventArgs.Cancel = True
 		Else
 			eventArgs.Cancel = Cancel
 		End If

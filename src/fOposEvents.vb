@@ -36,7 +36,8 @@ Partial Friend Class fOposEvents
         fMainForm.sbStatusBar.Items(0).Text = EventList.Text
     End Sub
     
-    Private Sub fOposEvents_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    ' Also on EventList.GotFocus: Mono raises no Activated when the user clicks into an MDI child already open.
+    Private Sub fOposEvents_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, EventList.GotFocus
         ' Only Copy stays enabled while this window is active.
         fMainForm.sbStatusBar.Items(0).Text = Me.Text
         fMainForm.mnuEditCopy.Enabled = True

@@ -30,7 +30,8 @@ Partial Friend Class fOposPrinter
         End If
     End Sub
 
-    Private Sub chkBold_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkBold.CheckStateChanged
+    ' CheckedChanged: Mono's Checked setter (Edit menu, toolbar) raises it alone, not CheckStateChanged.
+    Private Sub chkBold_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkBold.CheckedChanged
         ' Only state 1 (Checked) turns bold on; Indeterminate falls to the Else branch and clears
         ' bold on the text, toolbar item 4 and the menu.
         If chkBold.CheckState = 1 Then
@@ -57,7 +58,8 @@ Partial Friend Class fOposPrinter
 
     End Sub
 
-    Private Sub chkItalic_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkItalic.CheckStateChanged
+    ' CheckedChanged: Mono's Checked setter (Edit menu, toolbar) raises it alone, not CheckStateChanged.
+    Private Sub chkItalic_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkItalic.CheckedChanged
         ' Toolbar item 5 and the Italic menu follow this check box, so the three stay in step.
         If chkItalic.CheckState = 1 Then
             txtPrint.Font = VB6.FontChangeItalic(txtPrint.Font, True)
@@ -71,7 +73,8 @@ Partial Friend Class fOposPrinter
 
     End Sub
 
-    Private Sub chkUnderLine_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkUnderLine.CheckStateChanged
+    ' CheckedChanged: Mono's Checked setter (Edit menu, toolbar) raises it alone, not CheckStateChanged.
+    Private Sub chkUnderLine_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkUnderLine.CheckedChanged
         ' The underline type combo box can be used only while underline is on; toolbar item 6 and
         ' the menu follow the check box.
         If chkUnderLine.CheckState = 1 Then
@@ -156,8 +159,7 @@ Partial Friend Class fOposPrinter
                 txtPrint.Text = "123456789"
             Case "PtrBcsMaxicode"
                 txtPrint.Text = "123456789"
-            ' This case matches the item text exactly, including the trailing "&".
-            Case "PtrBcsCode128Parsed&"
+            Case "PtrBcsCode128Parsed"
                 txtPrint.Text = "{A567890"
             Case "PtrBcsOther"
                 txtPrint.Text = "123456789"

@@ -176,7 +176,8 @@ Partial Friend Class fOposProp
     End Sub
 	
 	'UPGRADE_WARNING: Form イベント fOposProp.Activate には、メニューのインスタンスを使用できるというトリガーが含まれています。 詳細については、'C0AA0867-15C3-43FE-9D91-BDEFB6192178"' をクリックしてください。
-	Private Sub fOposProp_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
+	' Also on lstProperties.GotFocus: Mono raises no Activated when the user clicks into an MDI child already open.
+	Private Sub fOposProp_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated, lstProperties.GotFocus
 		' Only Copy and toolbar item 1 stay usable from this window; cut, paste and toolbar items
 		' 0, 2 and 4 to 6 are turned off, and 4 to 6 are also unchecked. These indexes must match
 		' the main form's toolbar order.

@@ -74,7 +74,8 @@ Partial Friend Class fOposResults
 	
 	
 	'UPGRADE_WARNING: Form イベント fOposResults.Activate には、メニューのインスタンスを使用できるというトリガーが含まれています。 詳細については、'C0AA0867-15C3-43FE-9D91-BDEFB6192178"' をクリックしてください。
-	Private Sub fOposResults_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
+	' Also on Results.GotFocus: Mono raises no Activated when the user clicks into an MDI child already open.
+	Private Sub fOposResults_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated, Results.GotFocus
 
 
 		' Same menu and toolbar state as the properties window: only Copy and toolbar item 1 stay

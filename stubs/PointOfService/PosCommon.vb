@@ -18,7 +18,6 @@ Public MustInherit Class PosCommon
     Private mFreezeEvents As Boolean
     Private mPowerNotify As PowerNotification = PowerNotification.Disabled
     Private mCheckHealthText As String = ""
-    Private mBinaryConversion As Integer
 
     Public Event StatusUpdateEvent As StatusUpdateEventHandler
 
@@ -148,16 +147,6 @@ Public MustInherit Class PosCommon
         Get
             Return If(mEnabled AndAlso mPowerNotify = PowerNotification.Enabled, PowerState.Online, PowerState.Unknown)
         End Get
-    End Property
-
-    ''' <summary>0 none, 1 nibble, 2 decimal.</summary>
-    Public Property BinaryConversion As Integer
-        Get
-            Return mBinaryConversion
-        End Get
-        Set(ByVal value As Integer)
-            Store(mBinaryConversion, value, value >= 0 AndAlso value <= 2)
-        End Set
     End Property
 
     Public ReadOnly Property CapPowerReporting As PowerReporting = PowerReporting.Standard

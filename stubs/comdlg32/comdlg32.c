@@ -2,10 +2,11 @@
  * Stand-in for comdlg32.dll's GetOpenFileNameA and GetSaveFileNameA on this machine, which has no
  * Windows DLLs. It takes the OPENFILENAME structure as OposModule.vb declares it and as Mono marshals
  * it on 64-bit Linux (Integer fields of 4 bytes, String fields as pointers to ANSI text), shows a
- * real file chooser (zenity) with the structure's title, initial folder and filter, and writes the
- * chosen path into lpstrFile within nMaxFile. Cancel returns 0. The program's config maps
- * comdlg32.dll to this library with Mono's dllmap.
+ * real file chooser (zenity) with the structure's title, initial folder and filter, whose patterns
+ * match in any case as on Windows, and writes the chosen path into lpstrFile within nMaxFile.
+ * Cancel returns 0. The program's config maps comdlg32.dll to this library with Mono's dllmap.
  */
+#include <ctype.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -47,6 +48,16 @@ static char *unix_path(const char *path)
     return copy;
 }
 
+/* Appends one character of a pattern to arg: ';' parts patterns, a letter matches in either case. */
+static void add_pattern_char(char *arg, char c)
+{
+    size_t n = strlen(arg);
+    if (isalpha((unsigned char)c))
+        sprintf(arg + n, "[%c%c]", tolower((unsigned char)c), toupper((unsigned char)c));
+    else
+        sprintf(arg + n, "%c", c == ';' ? ' ' : c);
+}
+
 /*
  * Runs zenity and reads the chosen path. The filter is pairs of description and pattern, each
  * ended by a null character, the list ended by an empty description; patterns are split by ';'.
@@ -73,23 +84,17 @@ static int choose_file(OPENFILENAME *ofn, int save)
     }
     for (const char *f = ofn->lpstrFilter; f && *f && argc < MAX_ARGS - 2;) {
         const char *pattern = f + strlen(f) + 1;
-        char *arg = malloc(2 * strlen(f) + strlen(pattern) + 20);
+        char *arg = malloc(5 * strlen(f) + 4 * strlen(pattern) + 20);
         sprintf(arg, "--file-filter=%s |", f);
-        for (const char *p = pattern; *p; p++) {
-            size_t n = strlen(arg);
-            arg[n] = (*p == ';') ? ' ' : *p;
-            arg[n + 1] = '\0';
-        }
+        for (const char *p = pattern; *p; p++)
+            add_pattern_char(arg, *p);
         if (!*pattern) {
             /* Mono passes the filter only up to its first null character: the patterns are then
                taken from the description's parentheses, as in "Bitmap Files (*.bmp)". */
             const char *open = strrchr(f, '('), *close = strrchr(f, ')');
             if (open && close > open) {
-                for (const char *p = open + 1; p < close; p++) {
-                    size_t n = strlen(arg);
-                    arg[n] = (*p == ';') ? ' ' : *p;
-                    arg[n + 1] = '\0';
-                }
+                for (const char *p = open + 1; p < close; p++)
+                    add_pattern_char(arg, *p);
             } else {
                 strcat(arg, " *");
             }

@@ -36,7 +36,7 @@ Public Class DialogTests
         Click(fMainForm.frmOposPrinter.cmdPrintBitmap)
         Assert.Equal({"[Bitmap logo.bmp 4x2 width -11 align -1]"}, PaperLines())
         Assert.Contains("--title=Select Bitmap File  --filename=", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
-        Assert.Contains("--file-filter=Bitmap Files (*.bmp) |*.bmp", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
+        Assert.Contains("--file-filter=Bitmap Files (*.bmp) |*.[bB][mM][pP]", File.ReadAllText(Path.Combine(WorkFolder, "zenity-args")))
     End Sub
 
     <Fact>

@@ -4,13 +4,17 @@ Public Class ListTests
     <Fact>
     Public Sub EditCopyPutsTheSelectedResultsLineOnTheClipboard()
         Click(fMainForm.frmOposPrinter._cmdOpen_0)
+        fMainForm.frmOposPrinter.Activate()
+        Pump()
         With fMainForm.frmOposResults
-            .Activate()
             .Results.Focus()
             Pump()
             .Results.ClearSelected()
             .Results.SelectedIndex = 0
         End With
+        Assert.True(fMainForm.mnuEditCopy.Enabled)
+        ' A click also makes the window the active child, which Focus alone does not.
+        fMainForm.frmOposResults.Activate()
         fMainForm.mnuEditCopy.PerformClick()
         Assert.Equal(Results()(0) & vbCrLf, Clipboard.GetText())
     End Sub

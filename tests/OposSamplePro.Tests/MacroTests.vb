@@ -18,6 +18,16 @@ Public Class MacroTests
     End Sub
 
     <Fact>
+    Public Sub ADeviceOpenedByAMacroSendsItsEventsOnceThenFromThePanel()
+        RunMacro("Drawer.Open(x)", "Drawer.Claim(1000)", "Drawer.DeviceEnabled = True", "Drawer.OpenDrawer()")
+        Assert.Single(Events(), Function(line) line.Contains("DrawerStatusUpdateEvent-> Status=1 "))
+        Click(fMainForm.frmOposDrawer._cmdDrawerOpen_5)
+        Click(fMainForm.frmOposDrawer._cmdDrawerOpen_0)
+        Click(fMainForm.frmOposDrawer._cmdDrawerOpen_2)
+        Assert.Single(Events(), Function(line) line.Contains("DrawerStatusUpdateEvent-> Status=2001"))
+    End Sub
+
+    <Fact>
     Public Sub ALineWithoutADotStopsReadingWithAMessage()
         AnswerNextDialog(Nothing, "OK")
         RunMacro("Printer.Open(x)", "Printer Claim(1000)", "Printer.DeviceEnabled = True")
@@ -28,11 +38,9 @@ Public Class MacroTests
 
     <Fact>
     Public Sub OposConstantsSetTheirValues()
-        RunMacro("Printer.Open(x)", "Printer.PowerNotify = OPOS_PN_ENABLED", "Printer.MapMode = PTR_MM_METRIC", "Printer.BinaryConversion = 1")
+        RunMacro("Printer.Open(x)", "Printer.PowerNotify = OPOS_PN_ENABLED", "Printer.MapMode = PTR_MM_METRIC")
         Call RENEW_OPOS_PROPERTY()
         Assert.Contains("PowerNotify : PowerNotification.Enabled", Properties())
         Assert.Contains("MapMode : MapMode.Metric", Properties())
-        Assert.Contains("Printer_BinaryConversionProperty: ErrorCode-> OposSuccess", LogBuff)
-        Assert.Equal(1, fMainForm.frmOposPrinter.dicPrinter.Values.Single().BinaryConversion)
     End Sub
 End Class

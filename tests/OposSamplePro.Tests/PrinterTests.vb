@@ -38,6 +38,54 @@ Public Class PrinterTests
     End Sub
 
     <Fact>
+    Public Sub EditBoldTurnsThePrintTextBoldAndBack()
+        fMainForm.frmOposPrinter.txtPrint.Focus()
+        Pump()
+        fMainForm.mnuEditBold.PerformClick()
+        Assert.True(fMainForm.frmOposPrinter.txtPrint.Font.Bold)
+        fMainForm.mnuEditBold.PerformClick()
+        Assert.False(fMainForm.frmOposPrinter.txtPrint.Font.Bold)
+    End Sub
+
+    <Fact>
+    Public Sub Code128ParsedFillsItsSampleAndPrintsIt()
+        EnablePrinter()
+        With fMainForm.frmOposPrinter
+            .cmbBarcodeName.SelectedItem = "PtrBcsCode128Parsed"
+            Assert.Equal("{A567890", .txtPrint.Text)
+            Click(.cmdPrintBarcode)
+        End With
+        Assert.Contains(PaperLines(), Function(line) line.Contains("Code128Parsed") AndAlso line.Contains("{A567890"))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingDuringAPrintStopsItAndIsRefused()
+        EnablePrinter()
+        With fMainForm.frmOposPrinter
+            .txtPrint.Text = "Line" & vbCrLf
+            .txtQty.Text = "20"
+            .txtWaitTime.Text = "200"
+            CloseDuringThePrint(fMainForm.frmMsg)
+            Click(.cmdPrint)
+            Assert.Contains("ClearOutput-> OposSuccess", LastResult())
+            Assert.False(fMainForm.frmMsg.IsDisposed)
+            CloseDuringThePrint(fMainForm)
+            Click(.cmdPrint)
+        End With
+        Assert.Contains("ClearOutput-> OposSuccess", LastResult())
+        Assert.False(fMainForm.IsDisposed)
+    End Sub
+
+    Private Shared Sub CloseDuringThePrint(ByVal window As Form)
+        Dim timer As New Timer With {.Interval = 500}
+        AddHandler timer.Tick, Sub()
+                                   timer.Dispose()
+                                   window.Close()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
     Public Sub PrintTextPrintsBothLinesWithTheirEscapeSequences()
         EnablePrinter()
         With fMainForm.frmOposPrinter
