@@ -53,6 +53,7 @@ Public Class PrinterTests
         With fMainForm.frmOposPrinter
             .cmbBarcodeName.SelectedItem = "PtrBcsCode128Parsed"
             Assert.Equal("{A567890", .txtPrint.Text)
+            .cmbBarcodeTextPosition.SelectedIndex = 0
             Click(.cmdPrintBarcode)
         End With
         Assert.Contains(PaperLines(), Function(line) line.Contains("Code128Parsed") AndAlso line.Contains("{A567890"))
