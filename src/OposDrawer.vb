@@ -31,7 +31,7 @@ Module OposDrawerDrawerOpen
             fMainForm.dicErrCode(1).ResultCodeExtended = ext.ErrorCodeExtended
         End Try
         Res = fMainForm.dicErrCode(1).ResultCode
-        OposReturnValueResulCode.OposResult("PRN", "OpenDrawer", fMainForm.dicErrCode(1).ResultCode, 0)
+        OposReturnValueResulCode.OposResult("DRW", "OpenDrawer", fMainForm.dicErrCode(1).ResultCode, 0)
     End Sub
 End Module
 
