@@ -1393,14 +1393,14 @@ Module OposProperty
                         Case DisplayCursors.Reverse
                             fMainForm.frmOposProp.lstProperties.Items.Add("CursorType : DisplayCursors.Reverse")
                         Case DisplayCursors.Other
-                            fMainForm.frmOposProp.lstProperties.Items.Add("CursorType : DisplayCursors.DispCtNone")
+                            fMainForm.frmOposProp.lstProperties.Items.Add("CursorType : DisplayCursors.Other")
                         Case Else
                             fMainForm.frmOposProp.lstProperties.Items.Add("CursorType : " & iTemp)
                     End Select
                     fMainForm.frmOposProp.lstProperties.Items.Add("CursorUpdate : " & _
                                                                    Str(oposLD.CursorUpdate))
                     fMainForm.frmOposProp.lstProperties.Items.Add("CustomGlyphList : " & _
-                                                                   oposLD.CustomGlyphList.ToString)
+                                                                   ConvGlyphList(oposLD.CustomGlyphList))
                     fMainForm.frmOposProp.lstProperties.Items.Add("DeviceBrightness : " & _
                                                                    Str(oposLD.DeviceBrightness))
                     fMainForm.frmOposProp.lstProperties.Items.Add("DeviceColumns : " & _
@@ -1492,7 +1492,7 @@ Module OposProperty
                     fMainForm.frmOposProp.lstProperties.Items.Add("Rows : " & Str(oposLD.Rows))
                     fMainForm.frmOposProp.lstProperties.Items.Add("ScreenMode : " & Str(oposLD.ScreenMode))
                     fMainForm.frmOposProp.lstProperties.Items.Add("ScreenModeList : " & _
-                                                                   oposLD.ScreenModeList.ToString)
+                                                                   ConvScreenModeList(oposLD.ScreenModeList))
                     fMainForm.frmOposProp.lstProperties.Items.Add("ServiceObjectDescription : " & _
                                                                    oposLD.ServiceObjectDescription)
                     fMainForm.frmOposProp.lstProperties.Items.Add("ServiceObjectVersion : " & _
@@ -1925,6 +1925,30 @@ errPosExceptionHanding:
                 End If
             Next
         End If
+        Return retstr
+    End Function
+
+    ''' <summary>
+    ''' Joins the glyph ranges as character codes, for example "65-90,97-122".
+    ''' </summary>
+    Function ConvGlyphList(ByVal prop As RangeOfCharacters()) As String
+        Dim retstr As String = ""
+        For Each r As RangeOfCharacters In prop
+            If retstr <> "" Then retstr = retstr & ","
+            retstr = retstr & AscW(r.From).ToString & "-" & AscW(r.To).ToString
+        Next
+        Return retstr
+    End Function
+
+    ''' <summary>
+    ''' Joins the screen modes as rows x columns, for example "2x20,4x40".
+    ''' </summary>
+    Function ConvScreenModeList(ByVal prop As DisplayScreenMode()) As String
+        Dim retstr As String = ""
+        For Each m As DisplayScreenMode In prop
+            If retstr <> "" Then retstr = retstr & ","
+            retstr = retstr & m.Rows.ToString & "x" & m.Columns.ToString
+        Next
         Return retstr
     End Function
 

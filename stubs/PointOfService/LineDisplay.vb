@@ -124,8 +124,8 @@ Public Class LineDisplay
     Public ReadOnly Property CapScreenMode As Boolean = False
     Public ReadOnly Property CapVMarquee As Boolean = True
     Public ReadOnly Property CharacterSetList As Integer() = {CharacterSetUnicode, CharacterSetAscii, CharacterSetAnsi}
-    Public ReadOnly Property CustomGlyphList As Integer() = {}
-    Public ReadOnly Property ScreenModeList As Integer() = {}
+    Public ReadOnly Property CustomGlyphList As RangeOfCharacters() = {}
+    Public ReadOnly Property ScreenModeList As DisplayScreenMode() = {}
     Public ReadOnly Property GlyphHeight As Integer = 0
     Public ReadOnly Property GlyphWidth As Integer = 0
     Public ReadOnly Property MaximumX As Integer = 0
@@ -419,5 +419,27 @@ Public Class LineDisplay
             lines.Add("|" & line.ToString() & "|")
         Next
         File.WriteAllLines(Info.Setting("ScreenFile", "linedisplay-screen.txt"), lines)
+    End Sub
+End Class
+
+''' <summary>A range of character codes for which glyphs can be defined.</summary>
+Public Class RangeOfCharacters
+    Public Property From As Char
+    Public Property [To] As Char
+
+    Public Sub New(ByVal from As Char, ByVal [to] As Char)
+        Me.From = from
+        Me.To = [to]
+    End Sub
+End Class
+
+''' <summary>A screen mode of a line display: its rows and columns.</summary>
+Public Class DisplayScreenMode
+    Public ReadOnly Property Rows As Integer
+    Public ReadOnly Property Columns As Integer
+
+    Public Sub New(ByVal rows As Integer, ByVal columns As Integer)
+        Me.Rows = rows
+        Me.Columns = columns
     End Sub
 End Class

@@ -25,6 +25,7 @@ Public Class PropertyTests
         Dim drawerRows As List(Of String) = rows.Skip(rows.IndexOf("[ CHASHDRAWER PROPERTIES ]")).ToList()
         Assert.Equal("FreezeEvents : True", drawerRows.First(Function(row) row.StartsWith("FreezeEvents : ")))
         Assert.Contains("BlinkRate :  250", rows)
+        Assert.Contains("CustomGlyphList : ", rows)
         Assert.Equal(56, fMainForm.frmOposPrinter.dicPrinter.Values.Single().RecLineChars)
     End Sub
 
