@@ -172,6 +172,8 @@ Partial Module OposMacro
                 ' The result code is taken from the entry at key 1 of dicErrCode, not from
                 ' objDRAWER.
                 Value = fMainForm.dicErrCode(1).ResultCode
+                PropertyData.PropertyValue = CStr(Value)
+                PropertyData.PropertyValueCont = ""
                 '------------------------------------------------------------------------
                 'ResultCodeExtended
             Case "ResultCodeExtended", "9"
