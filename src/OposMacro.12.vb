@@ -175,6 +175,8 @@ Partial Module OposMacro
                 'Property値設定
                 Select Case fMainForm.dicErrCode(2).ResultCode
                 End Select
+                PropertyData.PropertyValue = CStr(fMainForm.dicErrCode(2).ResultCode)
+                PropertyData.PropertyValueCont = ""
 
             Case "ResultCodeExtended", "9"
 
@@ -274,7 +276,7 @@ Partial Module OposMacro
             Case "DeviceDescription", "15"
 
                 'Property名設定
-                PropertyData.PropertyName = "DeviceDescription "
+                PropertyData.PropertyName = "DeviceDescription"
                 PropertyData.PropertyCont = "デバイスを識別する文字列"
                 'Property値設定
                 PropertyData.PropertyValue = ctrlLD.DeviceDescription
@@ -407,10 +409,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapCustomGlyph
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "CustomGlyphの定義可"
+                        PropertyData.PropertyValueCont = "CustomGlyphの定義可"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "CustomGlyphの定義不可"
+                        PropertyData.PropertyValueCont = "CustomGlyphの定義不可"
                 End Select
 
             Case "CapDescriptors", CStr(25)
@@ -421,10 +423,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapDescriptors
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "サポートします"
+                        PropertyData.PropertyValueCont = "サポートします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                 End Select
 
             Case "CapHMarquee", CStr(26)
@@ -435,10 +437,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapHMarquee
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "サポートします"
+                        PropertyData.PropertyValueCont = "サポートします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                 End Select
 
             Case "CapICharWait", CStr(27)
@@ -449,10 +451,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapICharWait
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "サポートします"
+                        PropertyData.PropertyValueCont = "サポートします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                 End Select
 
 
@@ -464,10 +466,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapMapCharacterSet
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "可能"
+                        PropertyData.PropertyValueCont = "可能"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "不可能"
+                        PropertyData.PropertyValueCont = "不可能"
                 End Select
 
             Case "CapReadBack", CStr(29)
@@ -481,10 +483,10 @@ Partial Module OposMacro
                     ' Only 0 and 1 are mapped; any other value leaves PropertyValue unchanged.
                     Case 0
                         PropertyData.PropertyValue = "DISP_CRB_NONE"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                     Case 1
                         PropertyData.PropertyValue = "DISP_CRB_SINGLE"
-                        PropertyData.PropertyCont = "１度に１文字の読み取りをサポートします"
+                        PropertyData.PropertyValueCont = "１度に１文字の読み取りをサポートします"
                 End Select
 
             Case "CapReverse", CStr(30)
@@ -496,13 +498,13 @@ Partial Module OposMacro
                     ' Only 0 to 2 are mapped; any other value leaves PropertyValue unchanged.
                     Case 0
                         PropertyData.PropertyValue = "DISP_CR_NONE"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                     Case 1
                         PropertyData.PropertyValue = "DISP_CR_REVERSEALL"
-                        PropertyData.PropertyCont = "ディスプレイ上の全ての文字が同時に反転するか、または反転しません"
+                        PropertyData.PropertyValueCont = "ディスプレイ上の全ての文字が同時に反転するか、または反転しません"
                     Case 2
                         PropertyData.PropertyValue = "DISP_CR_REVERSEEACH"
-                        PropertyData.PropertyCont = "任意の文字単位に反転が可能"
+                        PropertyData.PropertyValueCont = "任意の文字単位に反転が可能"
                 End Select
 
             Case "CapScreenMode", CStr(31)
@@ -513,10 +515,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapScreenMode
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "サポートします"
+                        PropertyData.PropertyValueCont = "サポートします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                 End Select
 
             Case "CapVMarquee", CStr(32)
@@ -527,10 +529,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CapVMarquee
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "サポートします"
+                        PropertyData.PropertyValueCont = "サポートします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "サポートしません"
+                        PropertyData.PropertyValueCont = "サポートしません"
                 End Select
 
             Case "BlinkRate", CStr(33)
@@ -582,29 +584,29 @@ Partial Module OposMacro
                 'Property値設定
                 Dim cd As Integer = ctrlLD.CharacterSet
                 ' The ranges leave gaps: 0 to 100, 200 to 399, 991 to 996 and negative values
-                ' match no case. For those values PropertyValue and PropertyCont keep their
+                ' match no case. For those values PropertyValue and PropertyValueCont keep their
                 ' incoming contents.
                 Select Case cd
                     Case 101 To 199
                         ' Unlike the CStr used elsewhere, Str reserves a leading space for the
                         ' sign of a non-negative number. So 932 becomes " 932", not "932".
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "Code Page、または、ASCII、WindowsANSI"
+                        PropertyData.PropertyValueCont = "Code Page、または、ASCII、WindowsANSI"
                     Case 400 To 990
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "Code Page、または、標準の値"
+                        PropertyData.PropertyValueCont = "Code Page、または、標準の値"
                     Case 997
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "Unicode(997)"
+                        PropertyData.PropertyValueCont = "Unicode(997)"
                     Case 998
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "ASCII(0x20～0x7Fの間のASCII)"
+                        PropertyData.PropertyValueCont = "ASCII(0x20～0x7Fの間のASCII)"
                     Case 999
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "WindowsANSI"
+                        PropertyData.PropertyValueCont = "WindowsANSI"
                     Case Is >= 1000
                         PropertyData.PropertyValue = Str(cd)
-                        PropertyData.PropertyCont = "Windows Code Page"
+                        PropertyData.PropertyValueCont = "Windows Code Page"
                 End Select
 
 
@@ -623,10 +625,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.MapCharacterSet
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "アプケーションから渡された文字をCharacterSetプロパティで選択された文字セットにマップします"
+                        PropertyData.PropertyValueCont = "アプケーションから渡された文字をCharacterSetプロパティで選択された文字セットにマップします"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "マッピングをサポートしません"
+                        PropertyData.PropertyValueCont = "マッピングをサポートしません"
                 End Select
 
             Case "CurrentWindow", CStr(42)
@@ -675,22 +677,22 @@ Partial Module OposMacro
                     ' PropertyValue unchanged.
                     Case 0
                         PropertyData.PropertyValue = "DISP_CT_NONE"
-                        PropertyData.PropertyCont = "カーソルを表示しません"
+                        PropertyData.PropertyValueCont = "カーソルを表示しません"
                     Case 2
                         PropertyData.PropertyValue = "DISP_CT_BLOCK"
-                        PropertyData.PropertyCont = "ブロック型のカーソルを表示します"
+                        PropertyData.PropertyValueCont = "ブロック型のカーソルを表示します"
                     Case 4
                         PropertyData.PropertyValue = "DISP_CT_HALFBLOCK"
-                        PropertyData.PropertyCont = "ハーフブロック型のカーソルを表示します"
+                        PropertyData.PropertyValueCont = "ハーフブロック型のカーソルを表示します"
                     Case 8
                         PropertyData.PropertyValue = "DISP_CT_UNDERLINE"
-                        PropertyData.PropertyCont = "アンダーライン型のカーソルを表示します"
+                        PropertyData.PropertyValueCont = "アンダーライン型のカーソルを表示します"
                     Case 16
                         PropertyData.PropertyValue = "DISP_CT_REVERSE"
-                        PropertyData.PropertyCont = "文字反転型のカーソルを表示します"
+                        PropertyData.PropertyValueCont = "文字反転型のカーソルを表示します"
                     Case 32
                         PropertyData.PropertyValue = "DISP_CT_OTHER"
-                        PropertyData.PropertyCont = "その他の型のカーソルを表示します"
+                        PropertyData.PropertyValueCont = "その他の型のカーソルを表示します"
                 End Select
 
             Case "CursorUpdate", CStr(48)
@@ -701,10 +703,10 @@ Partial Module OposMacro
                 Select Case ctrlLD.CursorUpdate
                     Case True
                         PropertyData.PropertyValue = "True"
-                        PropertyData.PropertyCont = "最後の文字の次を指すよう更新"
+                        PropertyData.PropertyValueCont = "最後の文字の次を指すよう更新"
                     Case False
                         PropertyData.PropertyValue = "False"
-                        PropertyData.PropertyCont = "カーソルプロパティは更新されない"
+                        PropertyData.PropertyValueCont = "カーソルプロパティは更新されない"
                 End Select
 
 
@@ -719,22 +721,22 @@ Partial Module OposMacro
                     ' matter. Any value outside 0 to 5 leaves PropertyValue unchanged.
                     Case 0
                         PropertyData.PropertyValue = "DISP_MT_NONE"
-                        PropertyData.PropertyCont = "スクロールしません"
+                        PropertyData.PropertyValueCont = "スクロールしません"
                     Case 5
                         PropertyData.PropertyValue = "DISP_MT_INIT"
-                        PropertyData.PropertyCont = "マーキー初期化モード"
+                        PropertyData.PropertyValueCont = "マーキー初期化モード"
                     Case 1
                         PropertyData.PropertyValue = "DISP_MT_UP"
-                        PropertyData.PropertyCont = "上方向にスクロールします"
+                        PropertyData.PropertyValueCont = "上方向にスクロールします"
                     Case 2
                         PropertyData.PropertyValue = "DISP_MT_DOWN"
-                        PropertyData.PropertyCont = "下方向にスクロールします"
+                        PropertyData.PropertyValueCont = "下方向にスクロールします"
                     Case 3
                         PropertyData.PropertyValue = "DISP_MT_LEFT"
-                        PropertyData.PropertyCont = "左方向にスクロールします"
+                        PropertyData.PropertyValueCont = "左方向にスクロールします"
                     Case 4
                         PropertyData.PropertyValue = "DISP_MT_RIGHT"
-                        PropertyData.PropertyCont = "右方向にスクロールします"
+                        PropertyData.PropertyValueCont = "右方向にスクロールします"
                 End Select
 
             Case "MarqueeFormat", CStr(50)
@@ -747,10 +749,10 @@ Partial Module OposMacro
                     ' Only 0 and 1 are mapped; any other value leaves PropertyValue unchanged.
                     Case 0
                         PropertyData.PropertyValue = "DISP_MF_WALK"
-                        PropertyData.PropertyCont = "反対側からデータを置き進めることによりマーキーストロークが開始されます"
+                        PropertyData.PropertyValueCont = "反対側からデータを置き進めることによりマーキーストロークが開始されます"
                     Case 1
                         PropertyData.PropertyValue = "DISP_MF_PLACE"
-                        PropertyData.PropertyCont = "文字を置くようにマーキーストロークを開始します"
+                        PropertyData.PropertyValueCont = "文字を置くようにマーキーストロークを開始します"
                 End Select
 
             Case "MarqueeUnitWait", CStr(51)
@@ -785,13 +787,13 @@ Partial Module OposMacro
                     ' mapped, so a higher mode leaves it unchanged.
                     Case 0
                         PropertyData.PropertyValue = "0"
-                        PropertyData.PropertyCont = "デフォルトスクリーンモード"
+                        PropertyData.PropertyValueCont = "デフォルトスクリーンモード"
                     Case 1
                         PropertyData.PropertyValue = "1"
-                        PropertyData.PropertyCont = "ScreenModeListの最初のモード"
+                        PropertyData.PropertyValueCont = "ScreenModeListの最初のモード"
                     Case 2
                         PropertyData.PropertyValue = "2"
-                        PropertyData.PropertyCont = "ScreenModeListの２番目のモード"
+                        PropertyData.PropertyValueCont = "ScreenModeListの２番目のモード"
                 End Select
 
             Case "CustomGlyphList", CStr(55)
@@ -799,7 +801,7 @@ Partial Module OposMacro
                 PropertyData.PropertyName = "CustomGlyphList"
                 PropertyData.PropertyCont = "Glyph定義リスト"
                 'Property値設定
-                PropertyData.PropertyValue = ctrlLD.CustomGlyphList.ToString()
+                PropertyData.PropertyValue = OposProperty.ConvGlyphList(ctrlLD.CustomGlyphList)
 
             Case "GlyphHeight", CStr(56)
                 'Property名設定
@@ -834,7 +836,7 @@ Partial Module OposMacro
                 PropertyData.PropertyName = "ScreenModeList"
                 PropertyData.PropertyCont = "スクリーンモード一覧"
                 'Property値設定
-                PropertyData.PropertyValue = ctrlLD.ScreenModeList.ToString()
+                PropertyData.PropertyValue = OposProperty.ConvScreenModeList(ctrlLD.ScreenModeList)
 
         End Select
 
