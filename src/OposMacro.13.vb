@@ -279,6 +279,7 @@ Partial Module OposMacro
         Dim intprinterindex As Short
         Dim strprinterName As String
         Try
+            comOposLog.Outlog_2 = ""
             ' The type is trimmed so that padding around the value in the script still matches.
             If Trim(mac_ObjectType) = "Printer" Then
                 ' The combo index 0 for the printer matches slot 0 in dicErrCode below. The drawer
