@@ -122,7 +122,7 @@ Partial Module OposMacro
                     Else
                         If Len(mac_lstr) <> l Then
                             '印字データが"で終わっていない場合
-                            mac_PrintData = mac_PrintData & Trim(Mid(mac_lstr, l, Len(mac_lstr) - l))
+                            mac_PrintData = mac_PrintData & Trim(Mid(mac_lstr, l, Len(mac_lstr) - l + 1))
                             l = s + 1
                         End If
                     End If
@@ -144,7 +144,7 @@ Partial Module OposMacro
                         l = s + 1
                     Else
                         If Len(mac_lstr) <> l Then
-                            code_str = Trim(Mid(mac_lstr, l, Len(mac_lstr) - l))
+                            code_str = Trim(Mid(mac_lstr, l, Len(mac_lstr) - l + 1))
                             If IsNumeric(code_str) Then
                                 mac_PrintData = mac_PrintData & Chr(Val(code_str))
                             End If
@@ -169,7 +169,7 @@ Partial Module OposMacro
                         l = s + 1
                     Else
                         If Len(mac_lstr) <> l Then
-                            code_str = Trim(Mid(mac_lstr, l, Len(mac_lstr) - l))
+                            code_str = Trim(Mid(mac_lstr, l, Len(mac_lstr) - l + 1))
                             If IsNumeric(code_str) Then
                                 mac_PrintData = mac_PrintData & Chr(code_str)
                             End If
