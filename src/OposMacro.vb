@@ -152,7 +152,9 @@ ErrHandler:
             ' before the bad line. Any partly filled slot at nCntLine lies past that index.
             GoTo LnEndSub
         Else
-            GoTo LnReadCont
+            Dim exRead As Exception = Err.GetException()
+            FileClose(1)
+            Throw exRead
         End If
     End Function
 

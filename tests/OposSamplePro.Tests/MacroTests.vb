@@ -37,6 +37,13 @@ Public Class MacroTests
     End Sub
 
     <Fact>
+    Public Sub AFileThatFailsToReadLeavesTheNextOneReadable()
+        Assert.ThrowsAny(Of Exception)(Sub() RunMacro("Printer.PrintNormal(" & String.Join(",", Enumerable.Repeat("1", 22)) & ")"))
+        RunMacro("LDisplay.Open(x)")
+        Assert.Contains("LDisplay_Open", LogBuff)
+    End Sub
+
+    <Fact>
     Public Sub OposConstantsSetTheirValues()
         RunMacro("Printer.Open(x)", "Printer.PowerNotify = OPOS_PN_ENABLED", "Printer.MapMode = PTR_MM_METRIC")
         Call RENEW_OPOS_PROPERTY()
