@@ -248,13 +248,14 @@ Module OposModule
                 rows_Property = dt_Property.Select("Device_Id = " & PosPrinter_Device_id.ToString & " And Name = '" & ValueName.Replace("'", "''") & "'")
                 StrUseNVRAM = rows_Property(0).Item("Value")
             Catch
+                StrUseNVRAM = Nothing
             End Try
         End If
 
-        ' Any failure above (missing key, file, table, row or field) is swallowed, and a printer
-        ' not in dicPrinter skips the lookup. In both cases StrUseNVRAM keeps whatever an earlier
-        ' call left, and the mode is derived from that. Before any successful read it is Nothing,
-        ' which gives "---".
+        ' Any failure above (missing key, file, table, row or field) is swallowed and clears
+        ' StrUseNVRAM, which gives "---". A printer not in dicPrinter skips the lookup, and then
+        ' StrUseNVRAM keeps whatever an earlier call left, and the mode is derived from that.
+        ' Before any successful read it is Nothing, which gives "---".
         If StrUseNVRAM = "000" Then
             InfoSetBitmapMode = "Raster bit image mode"
         ElseIf StrUseNVRAM = "001" Then
@@ -448,6 +449,11 @@ Module OposModule
             ' while Timer 10.3 gives Start 10 and waits until 10.5 (0.2 s).
             Do While Microsoft.VisualBasic.DateAndTime.Timer < Start + PauseTime / 1000
                 System.Windows.Forms.Application.DoEvents()
+
+                ' Timer restarts from zero at midnight; move Start back by one day to match.
+                If Microsoft.VisualBasic.DateAndTime.Timer < Start - 1 Then
+                    Start = Start - 86400
+                End If
 
                 ' Nothing in this module sets intCancelWaitFlag back to 0. While it stays 1, every
                 ' Wait ends after a single DoEvents.
