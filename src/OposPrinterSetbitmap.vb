@@ -151,7 +151,7 @@ Module OposPrinterSetbitmap
 							OposModule.fMainForm.dicErrCode.Item(0).ResultCode = ErrPrn4.ErrorCode
 							OposModule.fMainForm.dicErrCode.Item(0).ResultCodeExtended = ErrPrn4.ErrorCodeExtended
 						End Try
-						OposReturnValueResulCode.OposResult("PRN", "SetBitmap", OposModule.fMainForm.dicErrCode.Item(0).ResultCode, 0)
+						OposReturnValueResulCode.OposResult("PRN", "PrintNormal", OposModule.fMainForm.dicErrCode.Item(0).ResultCode, 0)
 					Next ID
 				End If
 			End If
