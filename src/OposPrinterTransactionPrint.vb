@@ -209,6 +209,7 @@ Module OposPrinterTransactionPrint
 			OposModule.fMainForm.dicErrCode.Item(0).ResultCode = ErrPrn10.ErrorCode
 			OposModule.fMainForm.dicErrCode.Item(0).ResultCodeExtended = ErrPrn10.ErrorCodeExtended
 		End Try
+		OposReturnValueResulCode.OposResult("PRN", "RecLinesToPaperCut", OposModule.fMainForm.dicErrCode.Item(0).ResultCode, 0)
 		' Adds one line break for each line between the print head and the cutter. For example, a
 		' value of 4 gives four CRLF pairs, which moves the last printed line past the cutter. A
 		' value of 0 gives the empty range 0 To -1.
