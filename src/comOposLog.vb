@@ -266,13 +266,13 @@ Module comOposLog
             Case Microsoft.PointOfService.DisplayCursors.Reverse
                 WORK = WORK & vbTab & "CursorType : DisplayCursors.Reverse" & vbCrLf
             Case Microsoft.PointOfService.DisplayCursors.Other
-                WORK = WORK & vbTab & "CursorType : DisplayCursors.DispCtNone" & vbCrLf
+                WORK = WORK & vbTab & "CursorType : DisplayCursors.Other" & vbCrLf
 
             Case Else
                 WORK = WORK & vbTab & "CursorType : " & CStr(i) & vbCrLf
         End Select
         WORK = WORK & vbTab & "CursorUpdate : " & Str(lnDisplay.CursorUpdate) & vbCrLf
-        WORK = WORK & vbTab & "CustomGlyphList : " & lnDisplay.CustomGlyphList.ToString & vbCrLf
+        WORK = WORK & vbTab & "CustomGlyphList : " & OposProperty.ConvGlyphList(lnDisplay.CustomGlyphList) & vbCrLf
         WORK = WORK & vbTab & "DeviceBrightness : " & Str(lnDisplay.DeviceBrightness) & vbCrLf
         WORK = WORK & vbTab & "DeviceColumns : " & Str(lnDisplay.DeviceColumns) & vbCrLf
         WORK = WORK & vbTab & "DeviceDescription : " & lnDisplay.DeviceDescription & vbCrLf
@@ -356,7 +356,7 @@ Module comOposLog
         End Select
         WORK = WORK & vbTab & "Rows : " & Str(lnDisplay.Rows) & vbCrLf
         WORK = WORK & vbTab & "ScreenMode : " & Str(lnDisplay.ScreenMode) & vbCrLf
-        WORK = WORK & vbTab & "ScreenModeList : " & lnDisplay.ScreenModeList.ToString & vbCrLf
+        WORK = WORK & vbTab & "ScreenModeList : " & OposProperty.ConvScreenModeList(lnDisplay.ScreenModeList) & vbCrLf
         WORK = WORK & vbTab & "ServiceObjectDescription : " & lnDisplay.ServiceObjectDescription & vbCrLf
         WORK = WORK & vbTab & "ServiceObjectVersion : " & lnDisplay.ServiceObjectVersion.ToString & vbCrLf
         ' Closed was ruled out at the top of the routine. The Closed case below can only be
