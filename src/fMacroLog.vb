@@ -7,7 +7,7 @@ Friend Class fMacroLog
     Dim IsInitializing As Boolean
     Private Sub cmdClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClear.Click
         Dim Response As Short
-        Response = MsgBox(My.Resources.str2006, CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), My.Application.Info.Title)
+        Response = MsgBox(My.Resources.str2006, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Application.Info.Title)
         If Response = MsgBoxResult.Yes Then 'Yes
             txtMacrolog.Text = "" 'Clear Display
             ' The buffer is cleared too, so a later save or reopen shows nothing.
