@@ -55,6 +55,8 @@ Module OposDeviceName
 
         ifIndex = fMainForm.frmOposDrawer.cmbDeviceName(1).SelectedIndex
 
+        ' With no drawer configured nothing is selected, and the title keeps no device name.
+        If ifIndex < 0 Then Exit Sub
         strLogical = fMainForm.frmOposDrawer.dicDrawerlist(ifIndex)
 
         ' The drawer control must already exist under strLogical. Nothing creates it here.

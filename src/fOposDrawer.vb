@@ -140,12 +140,16 @@ Friend Class fOposDrawer
         For Each deviceCash As DeviceInfo In drawerDevice
             cmbDeviceName.Item(1).Items.Add(GetDeviceDisplayName(deviceCash))
         Next
-        fMainForm.frmOposDrawer.cmbDeviceName(1).SelectedIndex = 0
+        If fMainForm.frmOposDrawer.cmbDeviceName(1).Items.Count > 0 Then
+            fMainForm.frmOposDrawer.cmbDeviceName(1).SelectedIndex = 0
+        End If
 
         Call fMainForm.cashDrawerLstDic()
         With fMainForm
             ' dicDrawerlist is read only after cashDrawerLstDic has run just above.
-            Call .cashDrawerDic(fMainForm.frmOposDrawer.dicDrawerlist(0))
+            If fMainForm.frmOposDrawer.dicDrawerlist.ContainsKey(0) Then
+                Call .cashDrawerDic(fMainForm.frmOposDrawer.dicDrawerlist(0))
+            End If
         End With
 
         Call OPOS_DRAWER_DEVICENAME_R()
@@ -164,10 +168,12 @@ Friend Class fOposDrawer
         '開いているデバイスをすべて閉じて、認証解除する 
         Index = 4
         ' Index 4 is Release and 5 is Close, the same actions as the button array. The claim is
-        ' released before the device is closed.
-        Call OPOS_DRAWER_OPEN_CLOSE(Index)
-        Index = 5
-        Call OPOS_DRAWER_OPEN_CLOSE(Index)
+        ' released before the device is closed. With no drawer configured there is none to close.
+        If cmbDeviceName(1).SelectedIndex >= 0 Then
+            Call OPOS_DRAWER_OPEN_CLOSE(Index)
+            Index = 5
+            Call OPOS_DRAWER_OPEN_CLOSE(Index)
+        End If
         '関連のあるプロパティの更新
         Call RENEW_OPOS_PROPERTY()
         Call ResultsListNewIndex()
@@ -261,10 +267,10 @@ Friend Class fOposDrawer
             i = 0
         Next
         ' The list may have shrunk, so the old selection is reused only if it still falls inside
-        ' the new item count. Otherwise the first entry is selected.
+        ' the new item count. Otherwise the first entry, if any, is selected.
         If combo_devName_0 >= 0 AndAlso combo_devName_0 < fMainForm.frmOposDrawer.cmbDeviceName(1).Items.Count Then
             fMainForm.frmOposDrawer.cmbDeviceName(1).SelectedIndex = combo_devName_0
-        Else
+        ElseIf fMainForm.frmOposDrawer.cmbDeviceName(1).Items.Count > 0 Then
             fMainForm.frmOposDrawer.cmbDeviceName(1).SelectedIndex = 0
         End If
     End Sub
