@@ -14,7 +14,7 @@ Partial Friend Class fOposEvents
         ' Cleared first, so copying with nothing selected leaves the clipboard empty rather than
         ' holding old text.
         My.Computer.Clipboard.Clear()
-        Dim i As Short
+        Dim i As Integer
         Dim work As String
         work = ""
         For i = 0 To EventList.Items.Count - 1
