@@ -92,6 +92,8 @@ Module OposDeviceName
 
         ifIndex = fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex
 
+        ' With no line display configured nothing is selected, and the title keeps no device name.
+        If ifIndex < 0 Then Exit Sub
         strLogical = fMainForm.frmOposLDisplay.diclDisplaylist(ifIndex)
 
         ' The display control must already exist under strLogical. Nothing creates it here.

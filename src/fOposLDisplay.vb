@@ -197,13 +197,17 @@ Friend Class fOposLDisplay
         For Each device As DeviceInfo In ldisplayDevice
             Me.cmbDeviceName(2).Items.Add(Me.GetDeviceDisplayName(device))
         Next
-        ' Requires at least one line display to be found, since index 0 must exist in the combo
-        ' and in diclDisplaylist.
-        fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex = 0
+        ' Index 0 is used only when at least one line display was found, since it must exist in
+        ' the combo and in diclDisplaylist.
+        If fMainForm.frmOposLDisplay.cmbDeviceName(2).Items.Count > 0 Then
+            fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex = 0
+        End If
         fMainForm.LinedisplayLstDic()
         ' diclDisplaylist is read only after LinedisplayLstDic, the same call the device handlers
         ' make to refill it after clearing it.
-        fMainForm.LinedisplayDic(fMainForm.frmOposLDisplay.diclDisplaylist(0))
+        If fMainForm.frmOposLDisplay.diclDisplaylist.ContainsKey(0) Then
+            fMainForm.LinedisplayDic(fMainForm.frmOposLDisplay.diclDisplaylist(0))
+        End If
         txtDisplayText.Text = "SAMPLE POS DISPLAY"
         For i = 0 To 2
             cmbRow.Items.Add(Str(i))
@@ -226,11 +230,14 @@ Friend Class fOposLDisplay
 
     Private Sub fOposLDisplay_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Dim Index As Short
-        ' Same indices as the buttons: release (4) comes before close (5).
+        ' Same indices as the buttons: release (4) comes before close (5). With no line display
+        ' configured there is none to close.
         Index = 4
-        Call OposOpenClose.OPOS_LDISPLAY_OPEN_CLOSE(Index)
-        Index = 5
-        Call OposOpenClose.OPOS_LDISPLAY_OPEN_CLOSE(Index)
+        If cmbDeviceName(2).SelectedIndex >= 0 Then
+            Call OposOpenClose.OPOS_LDISPLAY_OPEN_CLOSE(Index)
+            Index = 5
+            Call OposOpenClose.OPOS_LDISPLAY_OPEN_CLOSE(Index)
+        End If
         Call RENEW_OPOS_PROPERTY()
         Call ResultsListNewIndex()
         fOposLDisplayOpen = False
@@ -369,10 +376,10 @@ Friend Class fOposLDisplay
         Next
 
         ' The list may have shrunk after a removal, so the old index is reused only while it is
-        ' still in range; otherwise the first item is selected.
+        ' still in range; otherwise the first item is selected, if there is one.
         If selectno >= 0 AndAlso selectno < fMainForm.frmOposLDisplay.cmbDeviceName(2).Items.Count Then
             fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex = selectno
-        Else
+        ElseIf fMainForm.frmOposLDisplay.cmbDeviceName(2).Items.Count > 0 Then
             fMainForm.frmOposLDisplay.cmbDeviceName(2).SelectedIndex = 0
         End If
 
