@@ -224,8 +224,12 @@ Partial Friend Class fOposPrinter
 
     Private Sub fOposPrinter_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
         fMainForm.sbStatusBar.Items.Item(0).Text = Me.Text
-        ' Every activation starts from the receipt station.
-        PrintStation = Microsoft.PointOfService.PrinterStation.Receipt
+        ' Every activation takes the station from the checked station button.
+        If stationJ.Checked Then
+            PrintStation = Microsoft.PointOfService.PrinterStation.Journal
+        Else
+            PrintStation = Microsoft.PointOfService.PrinterStation.Receipt
+        End If
 
         ' The edit menu and toolbar belong to the main form and are shared, so this form disables
         ' the items it has no use for each time it becomes active.
