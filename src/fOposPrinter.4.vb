@@ -512,7 +512,7 @@ Partial Friend Class fOposPrinter
         Next
 
         If idx >= 0 Then
-            fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex = idx
+            fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex = Math.Min(idx, fMainForm.frmOposPrinter.cmbDeviceName(0).Items.Count - 1)
         Else
             fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex = 0
         End If
