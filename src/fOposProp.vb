@@ -95,8 +95,7 @@ Partial Friend Class fOposProp
 	
 	'UPGRADE_WARNING: cmdPropertyCopy.Click イベントは Click から Click に拡張されました。 詳細については、'FAE78A8D-8978-4FD4-8208-5B7324A8F795"' をクリックしてください。
 	Private Sub cmdPropertyCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPropertyCopy.Click
-		' i is a Short, so the loop bound overflows once the list holds more than 32768 items.
-		Dim i As Short
+		Dim i As Integer
 		Dim buffer As String = ""
 		
 		'クリップボードをクリア
@@ -114,7 +113,9 @@ Partial Friend Class fOposProp
 
         'クリップボードに書き込み
         'UPGRADE_WARNING: Clipboard オブジェクト には、プロパティ SetText のデフォルト メンバーを入れることができません。現在の SetText を置換する必要があります。 詳細については、'803EAE27-8AEE-4592-9730-C5AEB4BE08A7"' をクリックしてください。
-        My.Computer.Clipboard.SetText(buffer)
+        If buffer <> "" Then
+            My.Computer.Clipboard.SetText(buffer)
+        End If
 
 	End Sub
 	
