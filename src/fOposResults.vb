@@ -35,7 +35,7 @@ Partial Friend Class fOposResults
 	End Sub
 	
     Private Sub cmdResultCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdResultCopy.Click
-        Dim i As Short
+        Dim i As Integer
         Dim Buffer As String = ""
 
 
@@ -46,14 +46,15 @@ Partial Friend Class fOposResults
         For i = 0 To Results.Items.Count - 1 Step 1
 
             If Results.GetSelected(i) = True Then
-                ' As in the properties window, each selected line ends in CR LF in list order, and
-                ' i being a Short limits the loop to 32768 items.
+                ' As in the properties window, each selected line ends in CR LF in list order.
                 Buffer = Buffer & VB6.GetItemString(Results, i) & Chr(13) & Chr(10)
             End If
         Next i
 
         'UPGRADE_WARNING: Clipboard オブジェクト には、プロパティ SetText のデフォルト メンバーを入れることができません。現在の SetText を置換する必要があります。 詳細については、'803EAE27-8AEE-4592-9730-C5AEB4BE08A7"' をクリックしてください。
-        My.Computer.Clipboard.SetText(Buffer)
+        If Buffer <> "" Then
+            My.Computer.Clipboard.SetText(Buffer)
+        End If
 
     End Sub
 	

@@ -20,6 +20,13 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub CopyWithNothingSelectedLeavesTheClipboardEmpty()
+        Clipboard.SetText("old")
+        Click(fMainForm.frmOposResults.cmdResultCopy)
+        Assert.False(Clipboard.ContainsText())
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesTheResultsList()
         Click(fMainForm.frmOposPrinter._cmdOpen_0)
         Click(fMainForm.frmOposResults.cmdClearReturn)
