@@ -154,6 +154,8 @@ Partial Module OposMacro
                 PropertyData.PropertyName = "ResultCode"
                 PropertyData.PropertyCont = "Property変更時の戻り値の取得"
                 LongConstant = fMainForm.dicErrCode(0).ResultCode
+                PropertyData.PropertyValue = CStr(LongConstant)
+                PropertyData.PropertyValueCont = ""
             Case Is = "ResultCodeExtended", "10"
                 PropertyData.PropertyName = "ResultCodeExtended"
                 PropertyData.PropertyCont = "クラス固有のエラー情報"
