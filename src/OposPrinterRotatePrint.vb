@@ -428,6 +428,7 @@ Module OposPrinterRotatePrint
             OposModule.fMainForm.dicErrCode.Item(0).ResultCode = ex.ErrorCode
             OposModule.fMainForm.dicErrCode.Item(0).ResultCodeExtended = ex.ErrorCodeExtended
         End Try
+        OposReturnValueResulCode.OposResult("PRN", "RecLinesToPaperCut", OposModule.fMainForm.dicErrCode.Item(0).ResultCode, 0)
 
         ' The count goes through CStr, Val and CDbl and comes back as the same whole number, so
         ' the loop adds exactly nCount line breaks: 5 lines to the cutter gives 5 CrLf pairs. With
