@@ -17,6 +17,8 @@ Module OposDeviceName
 
         ifIndex = fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex
 
+        ' With no printer configured nothing is selected, and the title keeps no device name.
+        If ifIndex < 0 Then Exit Sub
         strLogical = fMainForm.frmOposPrinter.dicPrinterlist(ifIndex)
 
         ' There is no creation step here, so the control must already exist under strLogical.

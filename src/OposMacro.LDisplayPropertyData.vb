@@ -381,9 +381,9 @@ Partial Module OposMacro
                 PropertyData.PropertyCont = "CursorTypeプロパティで選択可能なカーソルの種類"
                 'Property値設定
                 Select Case ctrlLD.CapCursorType
-                    ' Only the exact values listed match. A value such as 10 (2 + 8) matches none
-                    ' of them and leaves PropertyValue unchanged. PropertyValueCont is not set in
-                    ' this case.
+                    ' The value is a bit mask: a single type shows its name, and a combination
+                    ' such as 10 (2 + 8) shows the number. PropertyValueCont is not set in this
+                    ' case.
                     Case 0
                         PropertyData.PropertyValue = "DISP_CCT_NONE"
                     Case 1
@@ -398,6 +398,8 @@ Partial Module OposMacro
                         PropertyData.PropertyValue = "DISP_CCT_REVERSE"
                     Case 32
                         PropertyData.PropertyValue = "DISP_CCT_OTHER"
+                    Case Else
+                        PropertyData.PropertyValue = CStr(CInt(ctrlLD.CapCursorType))
                 End Select
 
 

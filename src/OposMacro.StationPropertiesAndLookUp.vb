@@ -486,25 +486,30 @@ Partial Module OposMacro
         propertyData.PropertyValueCont = ""
         strExceptionflg = ""
 
+        ' A device type with none configured has nothing selected and is not resolved.
         printer_Index = fMainForm.frmOposPrinter.cmbDeviceName.Item(0).SelectedIndex
-        strPrinterDevice = fMainForm.frmOposPrinter.dicPrinterlist.Item(printer_Index)
-        If fMainForm.frmOposPrinter.dicPrinter.Count <= 0 _
-            Or fMainForm.frmOposPrinter.dicPrinter.ContainsKey(strPrinterDevice) = False Then
-            fMainForm.posPrinterDic(strPrinterDevice)
-            fMainForm.errCodeDic()
+        If printer_Index >= 0 Then
+            strPrinterDevice = fMainForm.frmOposPrinter.dicPrinterlist.Item(printer_Index)
+            If fMainForm.frmOposPrinter.dicPrinter.Count <= 0 _
+                Or fMainForm.frmOposPrinter.dicPrinter.ContainsKey(strPrinterDevice) = False Then
+                fMainForm.posPrinterDic(strPrinterDevice)
+                fMainForm.errCodeDic()
+            End If
+            myPosPrinter = fMainForm.frmOposPrinter.dicPrinter.Item(strPrinterDevice)
         End If
-        myPosPrinter = fMainForm.frmOposPrinter.dicPrinter.Item(strPrinterDevice)
 
         ' The drawer is resolved from the second combo box on the drawer form for every object
         ' type, just as the printer is above. Both resolutions run even for LDisplay.
         drawer_Index = fMainForm.frmOposDrawer.cmbDeviceName.Item(1).SelectedIndex
-        strDrawerDevice = fMainForm.frmOposDrawer.dicDrawerlist.Item(drawer_Index)
-        If fMainForm.frmOposDrawer.dicDrawer.Count <= 0 _
-            Or fMainForm.frmOposDrawer.dicDrawer.ContainsKey(strDrawerDevice) = False Then
-            fMainForm.cashDrawerDic(strDrawerDevice)
-            fMainForm.errCodeDic()
+        If drawer_Index >= 0 Then
+            strDrawerDevice = fMainForm.frmOposDrawer.dicDrawerlist.Item(drawer_Index)
+            If fMainForm.frmOposDrawer.dicDrawer.Count <= 0 _
+                Or fMainForm.frmOposDrawer.dicDrawer.ContainsKey(strDrawerDevice) = False Then
+                fMainForm.cashDrawerDic(strDrawerDevice)
+                fMainForm.errCodeDic()
+            End If
+            myCashDrawer = fMainForm.frmOposDrawer.dicDrawer.Item(strDrawerDevice)
         End If
-        myCashDrawer = fMainForm.frmOposDrawer.dicDrawer.Item(strDrawerDevice)
 
         Try
             ' strExceptionflg is set only after the Get call returns. A lookup that throws

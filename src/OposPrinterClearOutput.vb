@@ -8,6 +8,8 @@ Module OposPrinterClearOutput
         Dim ErrResult As ErrorInfo
 
         ArryIndex = fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex
+        ' With no printer configured nothing is selected and there is no output to clear.
+        If ArryIndex < 0 Then Exit Sub
         strLogicalName = fMainForm.frmOposPrinter.dicPrinterlist(ArryIndex)
         If fMainForm.frmOposPrinter.dicPrinter.Count <= 0 Or Not fMainForm.frmOposPrinter.dicPrinter.ContainsKey(strLogicalName) Then
             fMainForm.posPrinterDic(strLogicalName)

@@ -237,13 +237,13 @@ ErrHandler:
 
         ' Val reads only a leading number. Cancel, empty text, "0" and text starting with no digit
         ' all give 0 and keep the previous value. Negative input goes to the error branch. "1.5"
-        ' passes the check and CInt stores 2.
+        ' passes the check and CInt stores 2; "2000ms" stores 2000.
         dblTmp = Val(strText)
         If dblTmp = 0 Then
             'user clicked Cancel
             lngClaimTimeOut = lngTemp
         ElseIf dblTmp >= 1 And dblTmp <= 2147483647 Then
-            lngClaimTimeOut = CInt(strText)
+            lngClaimTimeOut = CInt(dblTmp)
         Else
             Call MsgBox((My.Resources.str2014), MsgBoxStyle.Critical, My.Application.Info.DirectoryPath)
             lngClaimTimeOut = lngTemp
@@ -743,6 +743,8 @@ ErrHandler:
         Dim AppId As New VB6.FixedLengthString(3)
         Dim PrtFunc As New VB6.FixedLengthString(1)
 
+        ' With every child window closed there is no active control to act on.
+        If ActiveMdiChild Is Nothing Then Exit Sub
         ' Printing text
         If ActiveMdiChild.ActiveControl Is frmOposPrinter.txtPrint Then
             frmOposPrinter.txtPrint.SelectedText = My.Computer.Clipboard.GetText
@@ -785,6 +787,8 @@ ErrHandler:
         Dim i As Short
         Dim clipstr As String
 
+        ' With every child window closed there is no active control to act on.
+        If ActiveMdiChild Is Nothing Then Exit Sub
         ' Clipboard.SetText rejects an empty string, hence the check. Because Clear runs first,
         ' copying with nothing selected leaves the clipboard empty.
         If ActiveMdiChild.ActiveControl Is frmOposPrinter.txtPrint Then
@@ -877,6 +881,8 @@ ErrHandler:
         Dim AppId As New VB6.FixedLengthString(3)
         Dim PrtFunc As New VB6.FixedLengthString(1)
 
+        ' With every child window closed there is no active control to act on.
+        If ActiveMdiChild Is Nothing Then Exit Sub
         ' Unlike copy, the clipboard is not cleared first. With an empty selection it keeps its
         ' old content, and only the empty selection is replaced.
         If ActiveMdiChild.ActiveControl Is frmOposPrinter.txtPrint Then

@@ -337,12 +337,16 @@ Partial Friend Class fOposPrinter
             cmbDeviceName(0).Items.Add(GetDeviceDisplayName(thisDevice))
         Next
 
-        ' Index 0 needs at least one printer in the list; with none found this assignment throws.
-        fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex = 0
+        ' Index 0 is used only when at least one printer was found.
+        If fMainForm.frmOposPrinter.cmbDeviceName(0).Items.Count > 0 Then
+            fMainForm.frmOposPrinter.cmbDeviceName(0).SelectedIndex = 0
+        End If
 
         fMainForm.posPrinterLstDic()
         ' Item(0) needs key 0 in dicPrinterlist, so posPrinterLstDic must run first.
-        fMainForm.posPrinterDic(fMainForm.frmOposPrinter.dicPrinterlist.Item(0))
+        If fMainForm.frmOposPrinter.dicPrinterlist.ContainsKey(0) Then
+            fMainForm.posPrinterDic(fMainForm.frmOposPrinter.dicPrinterlist.Item(0))
+        End If
         fMainForm.errCodeDic()
 
         txtColumn.Text = "0"
@@ -474,9 +478,11 @@ Partial Friend Class fOposPrinter
         fMainForm.mnuValidateData.Enabled = False
 
         ' Called with 4 and then 5, in that order, after the cancel flags are raised and before
-        ' the open flag is cleared.
-        Call OPOS_PRINTER_OPEN_CLOSE(4)
-        Call OPOS_PRINTER_OPEN_CLOSE(5)
+        ' the open flag is cleared. With no printer configured there is none to close.
+        If cmbDeviceName(0).SelectedIndex >= 0 Then
+            Call OPOS_PRINTER_OPEN_CLOSE(4)
+            Call OPOS_PRINTER_OPEN_CLOSE(5)
+        End If
 
         Call RENEW_OPOS_PROPERTY()
         Call ResultsListNewIndex()

@@ -20,6 +20,20 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub EditCommandsWithEveryWindowClosedDoNothing()
+        fMainForm.frmOposResults.Results.Focus()
+        Pump()
+        For Each child As Form In fMainForm.MdiChildren
+            child.Close()
+        Next
+        Pump()
+        Assert.True(fMainForm.mnuEditCopy.Enabled)
+        fMainForm.mnuEditCopy.PerformClick()
+        fMainForm.mnuEditCut_Click(Nothing, EventArgs.Empty)
+        fMainForm.mnuEditPaste_Click(Nothing, EventArgs.Empty)
+    End Sub
+
+    <Fact>
     Public Sub CopyWithNothingSelectedLeavesTheClipboardEmpty()
         Clipboard.SetText("old")
         Click(fMainForm.frmOposResults.cmdResultCopy)

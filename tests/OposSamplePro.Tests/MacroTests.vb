@@ -1,14 +1,6 @@
 Public Class MacroTests
     Inherits ProgramTest
 
-    Private Sub RunMacro(ParamArray lines As String())
-        Dim macro As String = Path.Combine(WorkFolder, "test.mac")
-        File.WriteAllLines(macro, lines)
-        LogBuff = ""
-        Mac_MacroStart(macro)
-        Pump()
-    End Sub
-
     <Fact>
     Public Sub LDisplayCommandsWorkOnThePanelsDisplay()
         RunMacro("LDisplay.Open(x)", "LDisplay.Claim(1000)", "LDisplay.DeviceEnabled = True")
@@ -25,6 +17,12 @@ Public Class MacroTests
         Click(fMainForm.frmOposDrawer._cmdDrawerOpen_0)
         Click(fMainForm.frmOposDrawer._cmdDrawerOpen_2)
         Assert.Single(Events(), Function(line) line.Contains("DrawerStatusUpdateEvent-> Status=2001"))
+    End Sub
+
+    <Fact>
+    Public Sub LookUpPropertyShowsACombinedCursorTypeMask()
+        RunMacro("LDisplay.Open(x)", "LDisplay.LookUpProperty(CapCursorType)")
+        Assert.Contains("LDisplay_CapCursorType Value: 10", LogBuff)
     End Sub
 
     <Fact>

@@ -35,6 +35,9 @@ Public Class PrinterTests
         AnswerNextDialog("", "Cancel")
         fMainForm.mnuEditClaimTimeOut.PerformClick()
         Assert.Equal(2500, lngClaimTimeOut)
+        AnswerNextDialog("3000ms", "OK")
+        fMainForm.mnuEditClaimTimeOut.PerformClick()
+        Assert.Equal(3000, lngClaimTimeOut)
     End Sub
 
     <Fact>

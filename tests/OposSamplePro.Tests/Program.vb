@@ -58,6 +58,15 @@ Public MustInherit Class ProgramTest
         Return If(File.Exists(paper), File.ReadAllLines(paper), New String() {})
     End Function
 
+    ''' <summary>Runs a macro file of these lines, as Run in the macro window does.</summary>
+    Protected Sub RunMacro(ParamArray lines As String())
+        Dim macro As String = Path.Combine(WorkFolder, "test.mac")
+        File.WriteAllLines(macro, lines)
+        LogBuff = ""
+        Mac_MacroStart(macro)
+        Pump()
+    End Sub
+
     ''' <summary>Open, Claim and DevEnabledTrue on the printer panel.</summary>
     Protected Shared Sub EnablePrinter()
         With fMainForm.frmOposPrinter
